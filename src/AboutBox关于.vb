@@ -1,0 +1,3 @@
+Public Class AboutBox关于
+
+End Class

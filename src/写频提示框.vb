@@ -1,0 +1,3 @@
+Public Class 写频提示框
+
+End Class

@@ -1,0 +1,3 @@
+Public Class 读频提示框
+
+End Class
