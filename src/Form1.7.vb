@@ -29,7 +29,7 @@ Partial Public Class Form1
         InitializeComponent()
     End Sub
 
-    Private Sub ToolStripLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
         ' EndEdit commits the cell still being edited into the grid, so the following save
         ' includes it.
         DataGridView1.EndEdit()
@@ -45,7 +45,7 @@ Partial Public Class Form1
         Language_rs("zh-CHS")
         ReadLine_Text("信道表")
     End Sub
-    Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
         DataGridView1.EndEdit()
         DataGridView2.EndEdit()
         System.Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("en")
@@ -55,7 +55,7 @@ Partial Public Class Form1
         Language_rs("en")
         ReadLine_Text("信道表")
     End Sub
-    Private Sub ToolStripLabel繁_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripLabel繁_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel繁.Click
         DataGridView1.EndEdit()
         DataGridView2.EndEdit()
         System.Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("zh-CHT")

@@ -457,6 +457,7 @@ Partial Class Form1
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.StatusStrip1.Name = "StatusStrip1"
+        Me.ToolStripStatusLabel频率范围.Text = "400-470MHz"
         Me.COMToolStripMenuItem.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         '
         'DataGridView1, DataGridView2: Form1_Load sets the row counts
