@@ -106,7 +106,7 @@ Partial Public Class Form1
     ''' left, bottom and right edges are drawn 2 px inside the box. The same layout is repeated in
     ''' the handlers below.
     ''' </summary>
-    Private Sub GroupBox侧键2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub GroupBox侧键2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox侧键2.Paint
         e.Graphics.DrawString(GroupBox侧键2.Text, GroupBox侧键2.Font, Brushes.Black, 6.0F, 0.0F)
         e.Graphics.DrawLine(Pens.Black, 1, 7, 8, 7)
         ' The gap in the top line follows the measured title width. Changing the title text or
@@ -117,7 +117,7 @@ Partial Public Class Form1
         e.Graphics.DrawLine(Pens.Black, GroupBox侧键2.Width - 2, 7, GroupBox侧键2.Width - 2, GroupBox侧键2.Height - 2)
     End Sub
 
-    Private Sub GroupBox侧键1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub GroupBox侧键1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox侧键1.Paint
         e.Graphics.DrawString(GroupBox侧键1.Text, GroupBox侧键1.Font, Brushes.Black, 6.0F, 0.0F)
         e.Graphics.DrawLine(Pens.Black, 1, 7, 8, 7)
         e.Graphics.DrawLine(Pens.Black, e.Graphics.MeasureString(GroupBox侧键1.Text, GroupBox侧键1.Font).Width + 8.0F, 7.0F, CSng(GroupBox侧键1.Width - 2), 7.0F)
@@ -126,7 +126,7 @@ Partial Public Class Form1
         e.Graphics.DrawLine(Pens.Black, GroupBox侧键1.Width - 2, 7, GroupBox侧键1.Width - 2, GroupBox侧键1.Height - 2)
     End Sub
 
-    Private Sub GroupBox侧键_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub GroupBox侧键_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox侧键.Paint
         e.Graphics.DrawString(GroupBox侧键.Text, GroupBox侧键.Font, Brushes.Black, 6.0F, 0.0F)
         e.Graphics.DrawLine(Pens.Black, 1, 7, 8, 7)
         e.Graphics.DrawLine(Pens.Black, e.Graphics.MeasureString(GroupBox侧键.Text, GroupBox侧键.Font).Width + 8.0F, 7.0F, CSng(GroupBox侧键.Width - 2), 7.0F)

@@ -15,7 +15,7 @@ Partial Public Class Form1
     ''' both paths, so every attempt must be typed in full. A Language other than en, zh-CHS or
     ''' zh-CHT shows no message, but the group is still shown or hidden.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         '进入工程
         If Me.TextBox密码.Text = "771081" Then
             Select Case Language
@@ -41,7 +41,7 @@ Partial Public Class Form1
         Me.TextBox密码.Text = ""
     End Sub
 
-    Private Sub Button参数读频_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button参数读频_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button参数读频.Click
 
         F_Debugging = True
         UARTCom = &H80
@@ -52,7 +52,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button参数写频_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button参数写频_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button参数写频.Click
 
         F_Debugging = True
         UARTCom = &H80
@@ -62,7 +62,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TextBoxPTTID码_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBoxPTTID码_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxPTTID码.KeyPress
         ' Allows only DTMF keys: 0-9, *, #, A-D in either case, and Backspace. Char.IsDigit also
         ' accepts non-ASCII Unicode decimal digits.
         If Char.IsDigit(e.KeyChar) Or e.KeyChar = "#" Or e.KeyChar = "*" Or e.KeyChar = "A" Or e.KeyChar = "B" Or e.KeyChar = "C" Or e.KeyChar = "D" _
@@ -263,7 +263,7 @@ Partial Public Class Form1
         写频提示框.ShowDialog()
     End Sub
 
-    Private Sub ComboBox侧键1短按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox侧键1短按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox侧键1短按.SelectedIndexChanged
         ' Short-press choices 3 and 5 force long press to index 0. The long-press handler repeats
         ' this test, so a later long-press pick is reset as well.
         If Me.ComboBox侧键1短按.SelectedIndex = 3 Or Me.ComboBox侧键1短按.SelectedIndex = 5 Then
@@ -271,19 +271,19 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox侧键1长按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox侧键1长按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox侧键1长按.SelectedIndexChanged
         If Me.ComboBox侧键1短按.SelectedIndex = 3 Or Me.ComboBox侧键1短按.SelectedIndex = 5 Then
             Me.ComboBox侧键1长按.SelectedIndex = 0
         End If
     End Sub
 
-    Private Sub ComboBox侧键2短按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox侧键2短按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox侧键2短按.SelectedIndexChanged
         If Me.ComboBox侧键2短按.SelectedIndex = 3 Or Me.ComboBox侧键2短按.SelectedIndex = 5 Then
             Me.ComboBox侧键2长按.SelectedIndex = 0
         End If
     End Sub
 
-    Private Sub ComboBox侧键2长按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox侧键2长按_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox侧键2长按.SelectedIndexChanged
         If Me.ComboBox侧键2短按.SelectedIndex = 3 Or Me.ComboBox侧键2短按.SelectedIndex = 5 Then
             Me.ComboBox侧键2长按.SelectedIndex = 0
         End If

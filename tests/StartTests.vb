@@ -4,7 +4,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstStartShowsEnglishWithTheDefaults()
-        Dim f = Start(FirstStart:=True)
+        Dim f = Start()
         Assert.Equal(16, f.DataGridView1.RowCount)
         Assert.Equal("CH", f.DataGridView1.TopLeftHeaderCell.Value)
         Assert.Equal("Channels", f.TabPage1.Text)
@@ -21,7 +21,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub LanguageLabelsRelabelTheWindowAndARestartKeepsTheLastOne()
-        Dim f = Start(FirstStart:=True)
+        Dim f = Start()
         TypeCell(f.DataGridView1, "Column接收频率", 0, "446.00625")
         f.ToolStripLabel1.PerformClick()
         Assert.Equal("关", f.Column亚音频解码.Items(0))
@@ -35,7 +35,7 @@ Public Class StartTests
         Assert.Equal("功能設置", f.TabPage2.Text)
         Assert.Equal("寫頻", Forms.写频提示框.Text)
 
-        f = Start()
+        f = Start(Restart:=True)
         Assert.Equal("關", f.Column亚音频解码.Items(0))
         Assert.Equal("關於", Forms.AboutBox关于.Text)
         f.ToolStripLabel2.PerformClick()
