@@ -242,8 +242,9 @@ Partial Public Class Form1
     End Sub
     Public Sub rsr232_Send_Fist()
         ' While DiscardNull is True, SerialPort drops every received 0x00 byte, so zero bytes from
-        ' the radio never reach the input buffer. RSR232_Exit sets it back to False.
-        SerialPort1.DiscardNull = True
+        ' the radio never reach the input buffer. RSR232_Exit sets it back to False. Mono has no
+        ' DiscardNull and throws NotImplementedException, which leaves the port as it is.
+        Try : SerialPort1.DiscardNull = True : Catch ex As NotImplementedException : End Try
 
         ' The handshake is always these 8 bytes, so Rsr232SendBuffe must hold at least 8.
         Rsr232SendBuffe(0) = &H6
@@ -284,7 +285,7 @@ Partial Public Class Form1
         RSR232Page = 0
         RSR232Add = 0
         Rsr232Received_JS = 1
-        SerialPort1.DiscardNull = False
+        Try : SerialPort1.DiscardNull = False : Catch ex As NotImplementedException : End Try
         If SerialPort1.IsOpen = True Then
             Try
                 ' If Close throws, the code waits 500 ms, pumps window messages and tries once

@@ -17,6 +17,8 @@ Partial Public Class Form1
 
         j = 0
 
+        RSR232_Receive()
+
         RSR232Time = RSR232Time - 1
 
         Time_Count = Time_Count + 1
@@ -307,10 +309,11 @@ Partial Public Class Form1
                         j = &H4190
 
                         ' Sixteen 19-byte entries start at &H4190. The digits start at +1, their
-                        ' length is at +12, and a 6-byte alias is at +13. Encoding.Default is the
+                        ' length is at +12, and a 6-byte alias is at +13, its padding zero bytes
+                        ' trimmed. Encoding.Default is the
                         ' machine's ANSI code page, so the alias text depends on the local system.
                         For i = 0 To &HF
-                            DataGridView2("Column别名", i).Value = System.Text.Encoding.Default.GetString(Channel_Data_Byte, i * 19 + j + 13, 6).ToString()
+                            DataGridView2("Column别名", i).Value = System.Text.Encoding.Default.GetString(Channel_Data_Byte, i * 19 + j + 13, 6).TrimEnd(Chr(0))
                             DataGridView2("ColumnDTMF码", i).Value = Get_DTMF(i * 19 + (j + 1), Channel_Data_Byte(i * 19 + j + 12))
                         Next
 
@@ -408,7 +411,7 @@ Partial Public Class Form1
 
                 Select Case (RSR232Stact)
                     Case 0
-                        SerialPort1.DiscardNull = True
+                        Try : SerialPort1.DiscardNull = True : Catch ex As NotImplementedException : End Try
 
                         If SerialPort1.IsOpen Then
                             Thread.Sleep(500) '延时500ms，确保串口IDLE ok

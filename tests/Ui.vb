@@ -78,6 +78,22 @@ Friend Module Ui
     End Function
 
     ''' <summary>
+    ''' Runs a job that opens the read or write dialog, presses the dialog's button and waits until the
+    ''' session closes it, returning the texts of the message boxes on the way.
+    ''' </summary>
+    Function Transfer(ByVal Job As Action) As List(Of String)
+        Return Answering(Job, OnDialog:=Sub(d) CType(d.Controls("Button1"), Button).PerformClick())
+    End Function
+
+    ''' <summary>
+    ''' Types a port into the box under 通信端口C and leaves it, which applies it.
+    ''' </summary>
+    Sub UsePort(ByVal f As Global.JALRADOR.Form1, ByVal Port As String)
+        f.COMToolStripMenuItem.ComboBox.Text = Port
+        GetType(ToolStripItem).GetMethod("OnMouseLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.COMToolStripMenuItem, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' Pumps window messages, so timers tick, until Done is true or Seconds have passed.
     ''' </summary>
     Function WaitUntil(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 15) As Boolean
