@@ -106,12 +106,11 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Presses a key in a control, as typing does, and tells whether its KeyPress handlers took it.
+    ''' Presses a key in a control, as typing does; the KeyPress handlers mark it Handled to refuse it.
     ''' </summary>
-    Function Press(ByVal Target As Control, ByVal Key As Char) As Boolean
-        Dim e As New KeyPressEventArgs(Key)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {e})
-        Return Not e.Handled
+    Function Press(ByVal Target As Control, ByVal Key As Char) As KeyPressEventArgs
+        Press = New KeyPressEventArgs(Key)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Press})
     End Function
 
     ''' <summary>

@@ -52,29 +52,27 @@ Public Class WindowTests
     <Fact>
     Public Sub KeyFiltersOfCodeBoxesAndGridCells()
         Dim f = Start()
-        Assert.True(Press(f.TextBoxPTTID码, "*"c))
-        Assert.False(Press(f.TextBoxPTTID码, "x"c))
-        Assert.False(Press(f.TextBox遥晕, "e"c))
+        Assert.False(Press(f.TextBoxPTTID码, "*"c).Handled)
+        Assert.True(Press(f.TextBoxPTTID码, "x"c).Handled)
+        Assert.True(Press(f.TextBox遥晕, "e"c).Handled)
         f.DataGridView1.CurrentCell = f.DataGridView1("Column接收频率", 4)
         f.DataGridView1.BeginEdit(True)
         Dim Editor = f.DataGridView1.EditingControl
         ' The fourth character of a frequency is its decimal point, and only one is taken.
         Editor.Text = "446"
-        Dim e As New KeyPressEventArgs("1"c)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Editor, {e})
-        Assert.Equal("."c, e.KeyChar)
+        Assert.Equal("."c, Press(Editor, "1"c).KeyChar)
         Editor.Text = "446.1"
-        Assert.False(Press(Editor, "."c))
+        Assert.True(Press(Editor, "."c).Handled)
         f.DataGridView1.CancelEdit()
         f.DataGridView1.CurrentCell = f.DataGridView1("Column亚音频解码", 4)
         f.DataGridView1.BeginEdit(True)
-        Assert.True(Press(f.DataGridView1.EditingControl, "D"c))
-        Assert.False(Press(f.DataGridView1.EditingControl, "X"c))
+        Assert.False(Press(f.DataGridView1.EditingControl, "D"c).Handled)
+        Assert.True(Press(f.DataGridView1.EditingControl, "X"c).Handled)
         f.DataGridView1.CancelEdit()
         f.DataGridView2.CurrentCell = f.DataGridView2("ColumnDTMF码", 0)
         f.DataGridView2.BeginEdit(True)
-        Assert.True(Press(f.DataGridView2.EditingControl, "#"c))
-        Assert.False(Press(f.DataGridView2.EditingControl, "e"c))
+        Assert.False(Press(f.DataGridView2.EditingControl, "#"c).Handled)
+        Assert.True(Press(f.DataGridView2.EditingControl, "e"c).Handled)
         f.DataGridView2.CancelEdit()
     End Sub
 
