@@ -19,8 +19,13 @@ Partial Public Class Form1
                 If Rsr232ReceivedBuffe(0) = &H6 Then
                     F_UART_RX_Stact0 = True
                     RSR232Time = RSR232_DELAY
-                    RSR232Stact += If(RSR232Stact = 0, 1, 2)
-                    If RSR232Stact = 1 Then RSR232_SendParrword() Else RSR232_SendBlock()
+                    If RSR232Stact = 0 Then
+                        RSR232Stact = 1
+                        RSR232_SendParrword()
+                    Else
+                        RSR232Stact = 3
+                        RSR232_SendBlock()
+                    End If
                 End If
             ElseIf RSR232Com = Asc("W") Then
                 UART_RX_Index = 0
