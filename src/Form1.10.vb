@@ -31,8 +31,9 @@ Partial Public Class Form1
         Dim bp As Byte() = New Byte(3) {}
         Array.Copy(Channel_Data_Byte, Address, bp, 0, 4)
         Array.Reverse(bp)
-        If BitConverter.ToUInt32(bp, 0) = UInt32.MaxValue Then Return ""
-        Return String.Format("{0:000.00000}", BitConverter.ToUInt32(bp, 0) / 1000000)
+        Dim Freq As UInt32 = BitConverter.ToUInt32(bp, 0)
+        If Freq = UInt32.MaxValue Then Return ""
+        Return String.Format("{0:000.00000}", Freq / 1000000)
     End Function
 
     ''' <summary>
@@ -68,11 +69,12 @@ Partial Public Class Form1
     ''' of byte Base + (No - 1) \ 8. "添加" sets the bit and "删除" clears it.
     ''' </summary>
     Sub CHStatus_Write(ByVal No As Integer, ByVal Status As String, ByVal Base As Integer)
+        Dim Pos As Integer = Base + (No - 1) \ 8
         Dim Mask As Byte = 1 << ((No - 1) Mod 8)
         If Status = "添加" Then
-            Channel_Data_Byte(Base + (No - 1) \ 8) = Channel_Data_Byte(Base + (No - 1) \ 8) Or Mask
+            Channel_Data_Byte(Pos) = Channel_Data_Byte(Pos) Or Mask
         Else
-            Channel_Data_Byte(Base + (No - 1) \ 8) = Channel_Data_Byte(Base + (No - 1) \ 8) And Not Mask
+            Channel_Data_Byte(Pos) = Channel_Data_Byte(Pos) And Not Mask
         End If
     End Sub
 
