@@ -463,6 +463,7 @@ Partial Public Class Form1
             tbox11 = New DataGridViewTextBoxEditingControl
             tbox11 = e.Control
             tbox11 = e.Control
+            RemoveHandler tbox11.KeyPress, AddressOf Cells_KeyPress
             AddHandler tbox11.KeyPress, AddressOf Cells_KeyPress
         ElseIf DataGridView1.CurrentCellAddress.X = 2 Or DataGridView1.CurrentCellAddress.X = 3 Then
             tbox = e.Control
@@ -474,6 +475,7 @@ Partial Public Class Form1
             tbox12 = New DataGridViewComboBoxEditingControl
             tbox12 = e.Control
             tbox12 = e.Control
+            RemoveHandler tbox12.KeyPress, AddressOf Cells_KeyPress
             AddHandler tbox12.KeyPress, AddressOf Cells_KeyPress
         End If
     End Sub
@@ -548,6 +550,7 @@ Partial Public Class Form1
             tbox11 = New DataGridViewTextBoxEditingControl
             tbox11 = e.Control
             tbox11 = e.Control
+            RemoveHandler tbox11.KeyPress, AddressOf Cells11_KeyPress
             AddHandler tbox11.KeyPress, AddressOf Cells11_KeyPress
 
         End If

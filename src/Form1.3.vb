@@ -67,14 +67,15 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub COMToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COMToolStripMenuItem.Click
         Dim Port_index As Integer
-        Port_index = COMToolStripMenuItem.ComboBox.SelectedIndex
+        Dim Port_name As String = COMToolStripMenuItem.ComboBox.Text
 
         COMToolStripMenuItem.ComboBox.Items.Clear()
         GetSerialPortNames()
 
         ' FindString matches by prefix and ignores case. If the current text is no longer listed,
-        ' the first port is selected; otherwise the earlier index is restored.
-        If -1 = COMToolStripMenuItem.ComboBox.FindString(COMToolStripMenuItem.ComboBox.Text) Then
+        ' the first port is selected; otherwise the port is selected where the new list holds it.
+        Port_index = COMToolStripMenuItem.ComboBox.FindString(Port_name)
+        If -1 = Port_index Then
             COMToolStripMenuItem.ComboBox.SelectedIndex = 0
         Else
             COMToolStripMenuItem.ComboBox.SelectedIndex = Port_index
@@ -154,7 +155,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GroupBox2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox2.Paint
-        e.Graphics.DrawString(GroupBox2.Text, GroupBox1.Font, Brushes.Black, 6.0F, 0.0F)
+        e.Graphics.DrawString(GroupBox2.Text, GroupBox2.Font, Brushes.Black, 6.0F, 0.0F)
         e.Graphics.DrawLine(Pens.Black, 1, 7, 8, 7)
         e.Graphics.DrawLine(Pens.Black, e.Graphics.MeasureString(GroupBox2.Text, GroupBox2.Font).Width + 8.0F, 7.0F, CSng(GroupBox2.Width - 2), 7.0F)
         e.Graphics.DrawLine(Pens.Black, 1, 7, 1, GroupBox2.Height - 2)
@@ -175,6 +176,7 @@ Partial Public Class Form1
 
         LinBrush = New System.Drawing.SolidBrush(Me.DataGridView1.RowHeadersDefaultCellStyle.ForeColor)
         e.Graphics.DrawString((e.RowIndex + 1).ToString(), Me.DataGridView1.DefaultCellStyle.Font, LinBrush, e.RowBounds.Location.X + 10, e.RowBounds.Location.Y + 5)
+        LinBrush.Dispose()
     End Sub
 
     Private Sub DataGridView2_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles DataGridView2.RowPostPaint
@@ -182,6 +184,7 @@ Partial Public Class Form1
 
         LinBrush = New System.Drawing.SolidBrush(Me.DataGridView2.RowHeadersDefaultCellStyle.ForeColor)
         e.Graphics.DrawString((e.RowIndex + 1).ToString(), Me.DataGridView2.DefaultCellStyle.Font, LinBrush, e.RowBounds.Location.X + 10, e.RowBounds.Location.Y + 5)
+        LinBrush.Dispose()
     End Sub
 
 
@@ -311,191 +314,189 @@ Partial Public Class Form1
         ' The built-in file and a saved file use the same layout, so any change here has to be
         ' made in the branch for other paths as well.
         If "信道表" = File_Name Then
-            Dim ObjStream As StreamReader
-            ObjStream = File.OpenText(Application.StartupPath + "\信道表")
+            Using ObjStream As StreamReader = File.OpenText(Application.StartupPath + "\信道表")
 
-            ' Each channel always takes ten lines whichever way they are read: receive frequency,
-            ' transmit frequency, and eight option lines. With CHANNELNUMBEL channels, the
-            ' settings start at line CHANNELNUMBEL × 10 + 1.
-            For File_Chnum = 0 To CHANNELNUMBEL - 1
-                DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
-                DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()
+                ' Each channel always takes ten lines whichever way they are read: receive frequency,
+                ' transmit frequency, and eight option lines. With CHANNELNUMBEL channels, the
+                ' settings start at line CHANNELNUMBEL × 10 + 1.
+                For File_Chnum = 0 To CHANNELNUMBEL - 1
+                    DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
+                    DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()
 
-                ' SPK_OUT_Range is True only when both frequencies of this channel are empty. It
-                ' is worked out again for every channel.
-                V_String = DataGridView1("Column接收频率", File_Chnum).Value
-                If "" = V_String Then
-                    V_String = DataGridView1("Column发射频率", File_Chnum).Value
+                    ' SPK_OUT_Range is True only when both frequencies of this channel are empty. It
+                    ' is worked out again for every channel.
+                    V_String = DataGridView1("Column接收频率", File_Chnum).Value
                     If "" = V_String Then
-                        SPK_OUT_Range = True
+                        V_String = DataGridView1("Column发射频率", File_Chnum).Value
+                        If "" = V_String Then
+                            SPK_OUT_Range = True
+                        Else
+                            SPK_OUT_Range = False
+                        End If
+
                     Else
                         SPK_OUT_Range = False
                     End If
 
-                Else
-                    SPK_OUT_Range = False
-                End If
-
-                ' For an unused channel, the eight option lines are copied as raw text without any
-                ' mapping. This keeps the line count at ten and avoids CInt on lines that may not
-                ' be numbers.
-                If SPK_OUT_Range = True Then
-                    DataGridView1("Column亚音频解码", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column亚音频编码", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column静噪模式", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column繁忙禁发", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("ColumnDTMF", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column宽窄带", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column发射功率", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column扫描添加", File_Chnum).Value = ObjStream.ReadLine()
-                Else
-                    V_String_1 = ObjStream.ReadLine()
-                    ' OFF in any of the three spellings maps to the first list item. Any other
-                    ' text goes through CTCSSConfig.
-                    If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
-                        DataGridView1("Column亚音频解码", File_Chnum).Value = Column亚音频解码.Items(0)
+                    ' For an unused channel, the eight option lines are copied as raw text without any
+                    ' mapping. This keeps the line count at ten and avoids CInt on lines that may not
+                    ' be numbers.
+                    If SPK_OUT_Range = True Then
+                        DataGridView1("Column亚音频解码", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column亚音频编码", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column静噪模式", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column繁忙禁发", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("ColumnDTMF", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column宽窄带", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column发射功率", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column扫描添加", File_Chnum).Value = ObjStream.ReadLine()
                     Else
-                        DataGridView1("Column亚音频解码", File_Chnum).Value = CTCSSConfig(V_String_1)
+                        V_String_1 = ObjStream.ReadLine()
+                        ' OFF in any of the three spellings maps to the first list item. Any other
+                        ' text goes through CTCSSConfig.
+                        If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
+                            DataGridView1("Column亚音频解码", File_Chnum).Value = Column亚音频解码.Items(0)
+                        Else
+                            DataGridView1("Column亚音频解码", File_Chnum).Value = CTCSSConfig(V_String_1)
+                        End If
+
+
+                        V_String_1 = ObjStream.ReadLine()
+                        If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
+                            DataGridView1("Column亚音频编码", File_Chnum).Value = Column亚音频编码.Items(0)
+                        Else
+                            DataGridView1("Column亚音频编码", File_Chnum).Value = CTCSSConfig(V_String_1)
+                        End If
+
+                        ' For a used channel, these lines hold list indexes, not display text.
+                        ' Non-numeric text makes CInt throw, and an index past the end of the list
+                        ' makes Items throw.
+                        DataGridView1("Column静噪模式", File_Chnum).Value = Column静噪模式.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column繁忙禁发", File_Chnum).Value = Column繁忙禁发.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("ColumnDTMF", File_Chnum).Value = ColumnDTMF.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column宽窄带", File_Chnum).Value = Column宽窄带.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column发射功率", File_Chnum).Value = Column发射功率.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column扫描添加", File_Chnum).Value = Column扫描添加.Items.Item(CInt(ObjStream.ReadLine))
                     End If
+                Next File_Chnum
 
+                ' After the channels come the general settings in a fixed order: the status texts,
+                ' then combo box indexes and check box states. CBool expects text such as True or
+                ' False; CInt expects an index that is valid for that box.
+                ToolStripStatusLabel最后编程日期.Text = ObjStream.ReadLine()
+                ComboBox超时禁发.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox扫描恢复.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox优先信道.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox按键音.Checked = CBool(ObjStream.ReadLine())
+                CheckBox省电.Checked = CBool(ObjStream.ReadLine())
+                ComboBox静噪等级.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox声控开关.Checked = CBool(ObjStream.ReadLine())
+                ComboBox声控增益.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox声控延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox信道播报.Checked = CBool(ObjStream.ReadLine())
+                CheckBox自动联系.Checked = CBool(ObjStream.ReadLine())
+                ComboBox尾音消除.SelectedIndex = CInt(ObjStream.ReadLine())
 
-                    V_String_1 = ObjStream.ReadLine()
-                    If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
-                        DataGridView1("Column亚音频编码", File_Chnum).Value = Column亚音频编码.Items(0)
-                    Else
-                        DataGridView1("Column亚音频编码", File_Chnum).Value = CTCSSConfig(V_String_1)
-                    End If
+                ComboBox语音报号.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox紧急呼叫开关.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox自动联系身份.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox拒绝紧急报警.Checked = CBool(ObjStream.ReadLine())
+                ComboBox侧键1短按.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox侧键1长按.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox侧键2短按.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox侧键2长按.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox开机提示音.Checked = CBool(ObjStream.ReadLine())
+                CheckBox1750.Checked = CBool(ObjStream.ReadLine())
+                ComboBox1750信令.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox耳语.Checked = CBool(ObjStream.ReadLine())
+                ComboBox主机发码间隔.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox从机超时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox从机报警间隔.SelectedIndex = CInt(ObjStream.ReadLine())
 
-                    ' For a used channel, these lines hold list indexes, not display text.
-                    ' Non-numeric text makes CInt throw, and an index past the end of the list
-                    ' makes Items throw.
-                    DataGridView1("Column静噪模式", File_Chnum).Value = Column静噪模式.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column繁忙禁发", File_Chnum).Value = Column繁忙禁发.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("ColumnDTMF", File_Chnum).Value = ColumnDTMF.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column宽窄带", File_Chnum).Value = Column宽窄带.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column发射功率", File_Chnum).Value = Column发射功率.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column扫描添加", File_Chnum).Value = Column扫描添加.Items.Item(CInt(ObjStream.ReadLine))
-                End If
-            Next File_Chnum
+                ' This status text sits in the middle of the settings block. Its position must be kept
+                ' even though it is not a setting.
+                ToolStripStatusLabel频率范围.Text = ObjStream.ReadLine()
 
-            ' After the channels come the general settings in a fixed order: the status texts,
-            ' then combo box indexes and check box states. CBool expects text such as True or
-            ' False; CInt expects an index that is valid for that box.
-            ToolStripStatusLabel最后编程日期.Text = ObjStream.ReadLine()
-            ComboBox超时禁发.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox扫描恢复.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox优先信道.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox按键音.Checked = CBool(ObjStream.ReadLine())
-            CheckBox省电.Checked = CBool(ObjStream.ReadLine())
-            ComboBox静噪等级.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox声控开关.Checked = CBool(ObjStream.ReadLine())
-            ComboBox声控增益.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox声控延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox信道播报.Checked = CBool(ObjStream.ReadLine())
-            CheckBox自动联系.Checked = CBool(ObjStream.ReadLine())
-            ComboBox尾音消除.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox机型.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox侧音.Checked = CBool(ObjStream.ReadLine())
+                ComboBox双音码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox双音码静音时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox首位码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox预载波时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox特殊码延时.SelectedIndex = CInt(ObjStream.ReadLine())
 
-            ComboBox语音报号.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox紧急呼叫开关.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox自动联系身份.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox拒绝紧急报警.Checked = CBool(ObjStream.ReadLine())
-            ComboBox侧键1短按.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox侧键1长按.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox侧键2短按.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox侧键2长按.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox开机提示音.Checked = CBool(ObjStream.ReadLine())
-            CheckBox1750.Checked = CBool(ObjStream.ReadLine())
-            ComboBox1750信令.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox耳语.Checked = CBool(ObjStream.ReadLine())
-            ComboBox主机发码间隔.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox从机超时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox从机报警间隔.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBoxPTTID.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox组码.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox自动复位时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox发送ANI.Checked = CBool(ObjStream.ReadLine())
+                ComboBoxDTMF工作状态.SelectedIndex = CInt(ObjStream.ReadLine())
 
-            ' This status text sits in the middle of the settings block. Its position must be kept
-            ' even though it is not a setting.
-            ToolStripStatusLabel频率范围.Text = ObjStream.ReadLine()
+                ToolStripStatusLabel版本.Text = ObjStream.ReadLine()
+                ToolStripStatusLabel序列号.Text = ObjStream.ReadLine()
 
-            ComboBox机型.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox侧音.Checked = CBool(ObjStream.ReadLine())
-            ComboBox双音码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox双音码静音时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox首位码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox预载波时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox特殊码延时.SelectedIndex = CInt(ObjStream.ReadLine())
+                ' The DTMF table has exactly 16 rows, read as alias then code, which is 32 lines. This
+                ' count does not depend on CHANNELNUMBEL.
+                For File_Chnum = 0 To 15
+                    DataGridView2("Column别名", File_Chnum).Value = ObjStream.ReadLine()
+                    DataGridView2("ColumnDTMF码", File_Chnum).Value = ObjStream.ReadLine()
 
-            ComboBoxPTTID.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox组码.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox自动复位时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox发送ANI.Checked = CBool(ObjStream.ReadLine())
-            ComboBoxDTMF工作状态.SelectedIndex = CInt(ObjStream.ReadLine())
+                Next File_Chnum
 
-            ToolStripStatusLabel版本.Text = ObjStream.ReadLine()
-            ToolStripStatusLabel序列号.Text = ObjStream.ReadLine()
-
-            ' The DTMF table has exactly 16 rows, read as alias then code, which is 32 lines. This
-            ' count does not depend on CHANNELNUMBEL.
-            For File_Chnum = 0 To 15
-                DataGridView2("Column别名", File_Chnum).Value = ObjStream.ReadLine()
-                DataGridView2("ColumnDTMF码", File_Chnum).Value = ObjStream.ReadLine()
-
-            Next File_Chnum
-
-            ' The calibration values are loaded as plain text into the text boxes, with no
-            ' parsing, so a malformed value stays in the box as read.
-            TextBox低频率.Text = ObjStream.ReadLine()
-            TextBox低频率高功率.Text = ObjStream.ReadLine()
-            TextBox低频率中功率.Text = ObjStream.ReadLine()
-            TextBox低频率低功率.Text = ObjStream.ReadLine()
-            TextBox13.Text = ObjStream.ReadLine()
-            TextBox中频率.Text = ObjStream.ReadLine()
-            TextBox中频率高功率.Text = ObjStream.ReadLine()
-            TextBox中频率中功率.Text = ObjStream.ReadLine()
-            TextBox中频率低功率.Text = ObjStream.ReadLine()
-            TextBox12.Text = ObjStream.ReadLine()
-            TextBox高频率.Text = ObjStream.ReadLine()
-            TextBox高频率高功率.Text = ObjStream.ReadLine()
-            TextBox高频率中功率.Text = ObjStream.ReadLine()
-            TextBox高频率低功率.Text = ObjStream.ReadLine()
-            TextBox11.Text = ObjStream.ReadLine()
-            TextBox4.Text = ObjStream.ReadLine()
-            TextBox3.Text = ObjStream.ReadLine()
-            TextBox2.Text = ObjStream.ReadLine()
-            TextBox1.Text = ObjStream.ReadLine()
-            TextBox10.Text = ObjStream.ReadLine()
-            TextBox5.Text = ObjStream.ReadLine()
-            TextBox8.Text = ObjStream.ReadLine()
-            TextBox7.Text = ObjStream.ReadLine()
-            TextBox6.Text = ObjStream.ReadLine()
-            TextBox9.Text = ObjStream.ReadLine()
-            TextBox调试静噪等级1级.Text = ObjStream.ReadLine()
-            TextBox调试静噪等级9级.Text = ObjStream.ReadLine()
-            TextBox调试VOX等级1级.Text = ObjStream.ReadLine()
-            TextBox调试VOX等级9级.Text = ObjStream.ReadLine()
-            TextBox待机低压.Text = ObjStream.ReadLine()
-            TextBox待机1级.Text = ObjStream.ReadLine()
-            TextBox待机2级.Text = ObjStream.ReadLine()
-            TextBox发射低压.Text = ObjStream.ReadLine()
-            TextBox发射1级.Text = ObjStream.ReadLine()
-            TextBox发射2级.Text = ObjStream.ReadLine()
-            TextBox发射最高电压.Text = ObjStream.ReadLine()
-            TextBox宽频偏.Text = ObjStream.ReadLine()
-            TextBox宽4095MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox宽4550MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox窄频偏.Text = ObjStream.ReadLine()
-            TextBox窄4095MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox窄4550MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox宽DTMF幅度.Text = ObjStream.ReadLine()
-            TextBox窄DTMF幅度.Text = ObjStream.ReadLine()
-            TextBox宽1750幅度.Text = ObjStream.ReadLine()
-            TextBox窄1750幅度.Text = ObjStream.ReadLine()
-            TextBox宽CTC频偏.Text = ObjStream.ReadLine()
-            TextBox窄CTC频偏.Text = ObjStream.ReadLine()
-            TextBox宽DCS频偏.Text = ObjStream.ReadLine()
-            TextBox窄DCS频偏.Text = ObjStream.ReadLine()
-            TextBox晶体偏差.Text = ObjStream.ReadLine()
-            ' The stream is closed only when every read succeeds. An exception thrown above ends
-            ' the method before this line.
-            ObjStream.Close()
+                ' The calibration values are loaded as plain text into the text boxes, with no
+                ' parsing, so a malformed value stays in the box as read.
+                TextBox低频率.Text = ObjStream.ReadLine()
+                TextBox低频率高功率.Text = ObjStream.ReadLine()
+                TextBox低频率中功率.Text = ObjStream.ReadLine()
+                TextBox低频率低功率.Text = ObjStream.ReadLine()
+                TextBox13.Text = ObjStream.ReadLine()
+                TextBox中频率.Text = ObjStream.ReadLine()
+                TextBox中频率高功率.Text = ObjStream.ReadLine()
+                TextBox中频率中功率.Text = ObjStream.ReadLine()
+                TextBox中频率低功率.Text = ObjStream.ReadLine()
+                TextBox12.Text = ObjStream.ReadLine()
+                TextBox高频率.Text = ObjStream.ReadLine()
+                TextBox高频率高功率.Text = ObjStream.ReadLine()
+                TextBox高频率中功率.Text = ObjStream.ReadLine()
+                TextBox高频率低功率.Text = ObjStream.ReadLine()
+                TextBox11.Text = ObjStream.ReadLine()
+                TextBox4.Text = ObjStream.ReadLine()
+                TextBox3.Text = ObjStream.ReadLine()
+                TextBox2.Text = ObjStream.ReadLine()
+                TextBox1.Text = ObjStream.ReadLine()
+                TextBox10.Text = ObjStream.ReadLine()
+                TextBox5.Text = ObjStream.ReadLine()
+                TextBox8.Text = ObjStream.ReadLine()
+                TextBox7.Text = ObjStream.ReadLine()
+                TextBox6.Text = ObjStream.ReadLine()
+                TextBox9.Text = ObjStream.ReadLine()
+                TextBox调试静噪等级1级.Text = ObjStream.ReadLine()
+                TextBox调试静噪等级9级.Text = ObjStream.ReadLine()
+                TextBox调试VOX等级1级.Text = ObjStream.ReadLine()
+                TextBox调试VOX等级9级.Text = ObjStream.ReadLine()
+                TextBox待机低压.Text = ObjStream.ReadLine()
+                TextBox待机1级.Text = ObjStream.ReadLine()
+                TextBox待机2级.Text = ObjStream.ReadLine()
+                TextBox发射低压.Text = ObjStream.ReadLine()
+                TextBox发射1级.Text = ObjStream.ReadLine()
+                TextBox发射2级.Text = ObjStream.ReadLine()
+                TextBox发射最高电压.Text = ObjStream.ReadLine()
+                TextBox宽频偏.Text = ObjStream.ReadLine()
+                TextBox宽4095MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox宽4550MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox窄频偏.Text = ObjStream.ReadLine()
+                TextBox窄4095MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox窄4550MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox宽DTMF幅度.Text = ObjStream.ReadLine()
+                TextBox窄DTMF幅度.Text = ObjStream.ReadLine()
+                TextBox宽1750幅度.Text = ObjStream.ReadLine()
+                TextBox窄1750幅度.Text = ObjStream.ReadLine()
+                TextBox宽CTC频偏.Text = ObjStream.ReadLine()
+                TextBox窄CTC频偏.Text = ObjStream.ReadLine()
+                TextBox宽DCS频偏.Text = ObjStream.ReadLine()
+                TextBox窄DCS频偏.Text = ObjStream.ReadLine()
+                TextBox晶体偏差.Text = ObjStream.ReadLine()
+                ' The stream is closed at End Using, also when a read above throws.
+            End Using
 
         ElseIf "Language" = File_Name Then
             Dim ObjStream As StreamReader
@@ -509,183 +510,182 @@ Partial Public Class Form1
             Return
 
         Else
-            Dim ObjStream As StreamReader
             ' A user file is opened by its full path, not from the program directory.
-            ObjStream = New StreamReader(File_Name)
-            ' This loop must stay line-for-line the same as the built-in branch, including the
-            ' unused-channel check and the OFF spellings.
-            For File_Chnum = 0 To CHANNELNUMBEL - 1
+            Using ObjStream As StreamReader = New StreamReader(File_Name)
+                ' This loop must stay line-for-line the same as the built-in branch, including the
+                ' unused-channel check and the OFF spellings.
+                For File_Chnum = 0 To CHANNELNUMBEL - 1
 
-                DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
-                DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()
+                    DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
+                    DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()
 
-                ' As above, a channel counts as unused only when both frequency lines are empty.
-                V_String = DataGridView1("Column接收频率", File_Chnum).Value
-                If "" = V_String Then
-                    V_String = DataGridView1("Column发射频率", File_Chnum).Value
+                    ' As above, a channel counts as unused only when both frequency lines are empty.
+                    V_String = DataGridView1("Column接收频率", File_Chnum).Value
                     If "" = V_String Then
-                        SPK_OUT_Range = True
+                        V_String = DataGridView1("Column发射频率", File_Chnum).Value
+                        If "" = V_String Then
+                            SPK_OUT_Range = True
+                        Else
+                            SPK_OUT_Range = False
+                        End If
+
                     Else
                         SPK_OUT_Range = False
                     End If
 
-                Else
-                    SPK_OUT_Range = False
-                End If
-
-                ' Unused channels keep their raw text, so every channel still takes ten lines.
-                If SPK_OUT_Range = True Then
-                    DataGridView1("Column亚音频解码", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column亚音频编码", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column静噪模式", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column繁忙禁发", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("ColumnDTMF", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column宽窄带", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column发射功率", File_Chnum).Value = ObjStream.ReadLine()
-                    DataGridView1("Column扫描添加", File_Chnum).Value = ObjStream.ReadLine()
-                Else
-
-                    V_String_1 = ObjStream.ReadLine()
-                    If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
-                        DataGridView1("Column亚音频解码", File_Chnum).Value = Column亚音频解码.Items(0)
+                    ' Unused channels keep their raw text, so every channel still takes ten lines.
+                    If SPK_OUT_Range = True Then
+                        DataGridView1("Column亚音频解码", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column亚音频编码", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column静噪模式", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column繁忙禁发", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("ColumnDTMF", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column宽窄带", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column发射功率", File_Chnum).Value = ObjStream.ReadLine()
+                        DataGridView1("Column扫描添加", File_Chnum).Value = ObjStream.ReadLine()
                     Else
-                        DataGridView1("Column亚音频解码", File_Chnum).Value = CTCSSConfig(V_String_1)
+
+                        V_String_1 = ObjStream.ReadLine()
+                        If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
+                            DataGridView1("Column亚音频解码", File_Chnum).Value = Column亚音频解码.Items(0)
+                        Else
+                            DataGridView1("Column亚音频解码", File_Chnum).Value = CTCSSConfig(V_String_1)
+                        End If
+
+
+                        V_String_1 = ObjStream.ReadLine()
+                        If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
+                            DataGridView1("Column亚音频编码", File_Chnum).Value = Column亚音频编码.Items(0)
+                        Else
+                            DataGridView1("Column亚音频编码", File_Chnum).Value = CTCSSConfig(V_String_1)
+                        End If
+
+                        ' These lines are list indexes. A file written with a shorter option list
+                        ' throws here.
+                        DataGridView1("Column静噪模式", File_Chnum).Value = Column静噪模式.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column繁忙禁发", File_Chnum).Value = Column繁忙禁发.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("ColumnDTMF", File_Chnum).Value = ColumnDTMF.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column宽窄带", File_Chnum).Value = Column宽窄带.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column发射功率", File_Chnum).Value = Column发射功率.Items.Item(CInt(ObjStream.ReadLine))
+                        DataGridView1("Column扫描添加", File_Chnum).Value = Column扫描添加.Items.Item(CInt(ObjStream.ReadLine))
+
                     End If
 
+                Next File_Chnum
 
-                    V_String_1 = ObjStream.ReadLine()
-                    If "OFF" = V_String_1 Or "关" = V_String_1 Or "關" = V_String_1 Then
-                        DataGridView1("Column亚音频编码", File_Chnum).Value = Column亚音频编码.Items(0)
-                    Else
-                        DataGridView1("Column亚音频编码", File_Chnum).Value = CTCSSConfig(V_String_1)
-                    End If
+                ' The settings block starts straight after the last channel and uses the same order as
+                ' the built-in file.
+                ToolStripStatusLabel最后编程日期.Text = ObjStream.ReadLine()
 
-                    ' These lines are list indexes. A file written with a shorter option list
-                    ' throws here.
-                    DataGridView1("Column静噪模式", File_Chnum).Value = Column静噪模式.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column繁忙禁发", File_Chnum).Value = Column繁忙禁发.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("ColumnDTMF", File_Chnum).Value = ColumnDTMF.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column宽窄带", File_Chnum).Value = Column宽窄带.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column发射功率", File_Chnum).Value = Column发射功率.Items.Item(CInt(ObjStream.ReadLine))
-                    DataGridView1("Column扫描添加", File_Chnum).Value = Column扫描添加.Items.Item(CInt(ObjStream.ReadLine))
+                ComboBox超时禁发.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox扫描恢复.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox优先信道.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox按键音.Checked = CBool(ObjStream.ReadLine())
+                CheckBox省电.Checked = CBool(ObjStream.ReadLine())
+                ComboBox静噪等级.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox声控开关.Checked = CBool(ObjStream.ReadLine())
+                ComboBox声控增益.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox声控延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox信道播报.Checked = CBool(ObjStream.ReadLine())
+                CheckBox自动联系.Checked = CBool(ObjStream.ReadLine())
+                ComboBox尾音消除.SelectedIndex = CInt(ObjStream.ReadLine())
 
-                End If
+                ComboBox语音报号.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox紧急呼叫开关.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox自动联系身份.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox拒绝紧急报警.Checked = CBool(ObjStream.ReadLine())
+                ComboBox侧键1短按.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox侧键1长按.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox侧键2短按.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox侧键2长按.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox开机提示音.Checked = CBool(ObjStream.ReadLine())
+                CheckBox1750.Checked = CBool(ObjStream.ReadLine())
+                ComboBox1750信令.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox耳语.Checked = CBool(ObjStream.ReadLine())
+                ComboBox主机发码间隔.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox从机超时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox从机报警间隔.SelectedIndex = CInt(ObjStream.ReadLine())
 
-            Next File_Chnum
+                ToolStripStatusLabel频率范围.Text = ObjStream.ReadLine()
 
-            ' The settings block starts straight after the last channel and uses the same order as
-            ' the built-in file.
-            ToolStripStatusLabel最后编程日期.Text = ObjStream.ReadLine()
+                ComboBox机型.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox侧音.Checked = CBool(ObjStream.ReadLine())
+                ComboBox双音码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox双音码静音时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox首位码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox预载波时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox特殊码延时.SelectedIndex = CInt(ObjStream.ReadLine())
 
-            ComboBox超时禁发.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox扫描恢复.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox优先信道.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox按键音.Checked = CBool(ObjStream.ReadLine())
-            CheckBox省电.Checked = CBool(ObjStream.ReadLine())
-            ComboBox静噪等级.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox声控开关.Checked = CBool(ObjStream.ReadLine())
-            ComboBox声控增益.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox声控延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox信道播报.Checked = CBool(ObjStream.ReadLine())
-            CheckBox自动联系.Checked = CBool(ObjStream.ReadLine())
-            ComboBox尾音消除.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBoxPTTID.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox组码.SelectedIndex = CInt(ObjStream.ReadLine())
+                ComboBox自动复位时间.SelectedIndex = CInt(ObjStream.ReadLine())
+                CheckBox发送ANI.Checked = CBool(ObjStream.ReadLine())
+                ComboBoxDTMF工作状态.SelectedIndex = CInt(ObjStream.ReadLine())
 
-            ComboBox语音报号.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox紧急呼叫开关.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox自动联系身份.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox拒绝紧急报警.Checked = CBool(ObjStream.ReadLine())
-            ComboBox侧键1短按.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox侧键1长按.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox侧键2短按.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox侧键2长按.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox开机提示音.Checked = CBool(ObjStream.ReadLine())
-            CheckBox1750.Checked = CBool(ObjStream.ReadLine())
-            ComboBox1750信令.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox耳语.Checked = CBool(ObjStream.ReadLine())
-            ComboBox主机发码间隔.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox从机超时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox从机报警间隔.SelectedIndex = CInt(ObjStream.ReadLine())
+                ToolStripStatusLabel版本.Text = ObjStream.ReadLine()
+                ToolStripStatusLabel序列号.Text = ObjStream.ReadLine()
 
-            ToolStripStatusLabel频率范围.Text = ObjStream.ReadLine()
+                ' Sixteen alias and code pairs follow, as in the built-in file.
+                For File_Chnum = 0 To 15
+                    DataGridView2("Column别名", File_Chnum).Value = ObjStream.ReadLine()
+                    DataGridView2("ColumnDTMF码", File_Chnum).Value = ObjStream.ReadLine()
 
-            ComboBox机型.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox侧音.Checked = CBool(ObjStream.ReadLine())
-            ComboBox双音码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox双音码静音时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox首位码延时时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox预载波时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox特殊码延时.SelectedIndex = CInt(ObjStream.ReadLine())
+                Next File_Chnum
 
-            ComboBoxPTTID.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox组码.SelectedIndex = CInt(ObjStream.ReadLine())
-            ComboBox自动复位时间.SelectedIndex = CInt(ObjStream.ReadLine())
-            CheckBox发送ANI.Checked = CBool(ObjStream.ReadLine())
-            ComboBoxDTMF工作状态.SelectedIndex = CInt(ObjStream.ReadLine())
+                ' The calibration block ends the file. Any lines after the last value are ignored.
+                TextBox低频率.Text = ObjStream.ReadLine()
+                TextBox低频率高功率.Text = ObjStream.ReadLine()
+                TextBox低频率中功率.Text = ObjStream.ReadLine()
+                TextBox低频率低功率.Text = ObjStream.ReadLine()
+                TextBox13.Text = ObjStream.ReadLine()
+                TextBox中频率.Text = ObjStream.ReadLine()
+                TextBox中频率高功率.Text = ObjStream.ReadLine()
+                TextBox中频率中功率.Text = ObjStream.ReadLine()
+                TextBox中频率低功率.Text = ObjStream.ReadLine()
+                TextBox12.Text = ObjStream.ReadLine()
+                TextBox高频率.Text = ObjStream.ReadLine()
+                TextBox高频率高功率.Text = ObjStream.ReadLine()
+                TextBox高频率中功率.Text = ObjStream.ReadLine()
+                TextBox高频率低功率.Text = ObjStream.ReadLine()
+                TextBox11.Text = ObjStream.ReadLine()
+                TextBox4.Text = ObjStream.ReadLine()
+                TextBox3.Text = ObjStream.ReadLine()
+                TextBox2.Text = ObjStream.ReadLine()
+                TextBox1.Text = ObjStream.ReadLine()
+                TextBox10.Text = ObjStream.ReadLine()
+                TextBox5.Text = ObjStream.ReadLine()
+                TextBox8.Text = ObjStream.ReadLine()
+                TextBox7.Text = ObjStream.ReadLine()
+                TextBox6.Text = ObjStream.ReadLine()
+                TextBox9.Text = ObjStream.ReadLine()
+                TextBox调试静噪等级1级.Text = ObjStream.ReadLine()
+                TextBox调试静噪等级9级.Text = ObjStream.ReadLine()
+                TextBox调试VOX等级1级.Text = ObjStream.ReadLine()
+                TextBox调试VOX等级9级.Text = ObjStream.ReadLine()
+                TextBox待机低压.Text = ObjStream.ReadLine()
+                TextBox待机1级.Text = ObjStream.ReadLine()
+                TextBox待机2级.Text = ObjStream.ReadLine()
+                TextBox发射低压.Text = ObjStream.ReadLine()
+                TextBox发射1级.Text = ObjStream.ReadLine()
+                TextBox发射2级.Text = ObjStream.ReadLine()
+                TextBox发射最高电压.Text = ObjStream.ReadLine()
+                TextBox宽频偏.Text = ObjStream.ReadLine()
+                TextBox宽4095MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox宽4550MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox窄频偏.Text = ObjStream.ReadLine()
+                TextBox窄4095MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox窄4550MHZ频偏.Text = ObjStream.ReadLine()
+                TextBox宽DTMF幅度.Text = ObjStream.ReadLine()
+                TextBox窄DTMF幅度.Text = ObjStream.ReadLine()
+                TextBox宽1750幅度.Text = ObjStream.ReadLine()
+                TextBox窄1750幅度.Text = ObjStream.ReadLine()
+                TextBox宽CTC频偏.Text = ObjStream.ReadLine()
+                TextBox窄CTC频偏.Text = ObjStream.ReadLine()
+                TextBox宽DCS频偏.Text = ObjStream.ReadLine()
+                TextBox窄DCS频偏.Text = ObjStream.ReadLine()
+                TextBox晶体偏差.Text = ObjStream.ReadLine()
 
-            ToolStripStatusLabel版本.Text = ObjStream.ReadLine()
-            ToolStripStatusLabel序列号.Text = ObjStream.ReadLine()
-
-            ' Sixteen alias and code pairs follow, as in the built-in file.
-            For File_Chnum = 0 To 15
-                DataGridView2("Column别名", File_Chnum).Value = ObjStream.ReadLine()
-                DataGridView2("ColumnDTMF码", File_Chnum).Value = ObjStream.ReadLine()
-
-            Next File_Chnum
-
-            ' The calibration block ends the file. Any lines after the last value are ignored.
-            TextBox低频率.Text = ObjStream.ReadLine()
-            TextBox低频率高功率.Text = ObjStream.ReadLine()
-            TextBox低频率中功率.Text = ObjStream.ReadLine()
-            TextBox低频率低功率.Text = ObjStream.ReadLine()
-            TextBox13.Text = ObjStream.ReadLine()
-            TextBox中频率.Text = ObjStream.ReadLine()
-            TextBox中频率高功率.Text = ObjStream.ReadLine()
-            TextBox中频率中功率.Text = ObjStream.ReadLine()
-            TextBox中频率低功率.Text = ObjStream.ReadLine()
-            TextBox12.Text = ObjStream.ReadLine()
-            TextBox高频率.Text = ObjStream.ReadLine()
-            TextBox高频率高功率.Text = ObjStream.ReadLine()
-            TextBox高频率中功率.Text = ObjStream.ReadLine()
-            TextBox高频率低功率.Text = ObjStream.ReadLine()
-            TextBox11.Text = ObjStream.ReadLine()
-            TextBox4.Text = ObjStream.ReadLine()
-            TextBox3.Text = ObjStream.ReadLine()
-            TextBox2.Text = ObjStream.ReadLine()
-            TextBox1.Text = ObjStream.ReadLine()
-            TextBox10.Text = ObjStream.ReadLine()
-            TextBox5.Text = ObjStream.ReadLine()
-            TextBox8.Text = ObjStream.ReadLine()
-            TextBox7.Text = ObjStream.ReadLine()
-            TextBox6.Text = ObjStream.ReadLine()
-            TextBox9.Text = ObjStream.ReadLine()
-            TextBox调试静噪等级1级.Text = ObjStream.ReadLine()
-            TextBox调试静噪等级9级.Text = ObjStream.ReadLine()
-            TextBox调试VOX等级1级.Text = ObjStream.ReadLine()
-            TextBox调试VOX等级9级.Text = ObjStream.ReadLine()
-            TextBox待机低压.Text = ObjStream.ReadLine()
-            TextBox待机1级.Text = ObjStream.ReadLine()
-            TextBox待机2级.Text = ObjStream.ReadLine()
-            TextBox发射低压.Text = ObjStream.ReadLine()
-            TextBox发射1级.Text = ObjStream.ReadLine()
-            TextBox发射2级.Text = ObjStream.ReadLine()
-            TextBox发射最高电压.Text = ObjStream.ReadLine()
-            TextBox宽频偏.Text = ObjStream.ReadLine()
-            TextBox宽4095MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox宽4550MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox窄频偏.Text = ObjStream.ReadLine()
-            TextBox窄4095MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox窄4550MHZ频偏.Text = ObjStream.ReadLine()
-            TextBox宽DTMF幅度.Text = ObjStream.ReadLine()
-            TextBox窄DTMF幅度.Text = ObjStream.ReadLine()
-            TextBox宽1750幅度.Text = ObjStream.ReadLine()
-            TextBox窄1750幅度.Text = ObjStream.ReadLine()
-            TextBox宽CTC频偏.Text = ObjStream.ReadLine()
-            TextBox窄CTC频偏.Text = ObjStream.ReadLine()
-            TextBox宽DCS频偏.Text = ObjStream.ReadLine()
-            TextBox窄DCS频偏.Text = ObjStream.ReadLine()
-            TextBox晶体偏差.Text = ObjStream.ReadLine()
-
-            ObjStream.Close()
+            End Using
         End If
 
     End Sub

@@ -8,9 +8,11 @@ Partial Public Class Form1
     ''' <summary>
     ''' Packs the channel grid, DTMF list, options and calibration values into Channel_Data_Byte,
     ''' then stamps the time. Any value that fails to convert inside the Try stops packing at that
-    ''' point, and the exception is swallowed, so every later byte stays zero.
+    ''' point: the input format message is shown and False returned, so the caller writes nothing.
+    ''' Only the engineering write sends the calibration block from &amp;H4370, so for any other write
+    ''' a value there that fails leaves True.
     ''' </summary>
-    Sub Channel_Data_Write()
+    Function Channel_Data_Write() As Boolean
         Dim i, j, width As Integer
         Dim tp(16) As Byte
         Dim a() As Byte
@@ -58,11 +60,11 @@ Partial Public Class Form1
             End If
         Next
 
+        '当前写入到的POS坐标
+        Dim POS As Integer
         Try
 
             '-------------------------------------------------------------
-            '当前写入到的POS坐标
-            Dim POS As Integer
             POS = &H4130
             Dim tmpdata As Date
             ' The year is stored high byte first, so 0x07xx is written as 07 then xx.
@@ -367,9 +369,18 @@ Partial Public Class Form1
             Channel_Data_Byte(POS + 1) = TextBox窄DCS频偏.Text
             POS = &H43B1
             Channel_Data_Byte(POS + 0) = TextBox晶体偏差.Text
-
+            Return True
         Catch ex As Exception
-
+            If POS >= &H4370 And Not F_Debugging Then Return True
+            Select Case Language
+                Case "en"
+                    MsgBox("Input data format is wrong", MsgBoxStyle.Exclamation, Type)
+                Case "zh-CHS"
+                    MsgBox("输入的数据格式不对", MsgBoxStyle.Exclamation, Type)
+                Case "zh-CHT"
+                    MsgBox("输入的数据格式不对", MsgBoxStyle.Exclamation, Type)
+            End Select
+            Return False
         End Try
-    End Sub
+    End Function
 End Class

@@ -211,8 +211,8 @@ Partial Public Class Form1
 
                         End If
                     Next
-                    ' Any exception ends filling at the failing control without a message.
-                    ' Controls after it keep whatever they showed before.
+                    ' Any exception ends filling at the failing control with the input format
+                    ' message. Controls after it keep whatever they showed before.
                     Try
                         j = &H4130
 
@@ -265,12 +265,12 @@ Partial Public Class Form1
                         ' Long-press codes of 4 and above sit four places lower in the list, so 6
                         ' selects index 2. The byte in Channel_Data_Byte itself is rewritten, not
                         ' just the displayed index.
-                        If Channel_Data_Byte(j + 11) >= 2 Then
+                        If Channel_Data_Byte(j + 11) >= 4 Then
                             Channel_Data_Byte(j + 11) -= 4
                         End If
                         ComboBox侧键1长按.SelectedIndex = Channel_Data_Byte(j + 11)
                         ComboBox侧键2短按.SelectedIndex = Channel_Data_Byte(j + 12)
-                        If Channel_Data_Byte(j + 13) >= 2 Then
+                        If Channel_Data_Byte(j + 13) >= 4 Then
                             Channel_Data_Byte(j + 13) -= 4
                         End If
                         ComboBox侧键2长按.SelectedIndex = Channel_Data_Byte(j + 13)
@@ -367,7 +367,14 @@ Partial Public Class Form1
                         ComboBox机型.SelectedIndex = ComboBox机型.Items.IndexOf(MinFreq / 100000 & "-" & MaxFreq / 100000 & "MHz")
 
                     Catch ex As Exception
-
+                        Select Case Language
+                            Case "en"
+                                MsgBox("Input data format is wrong", MsgBoxStyle.Exclamation, Type)
+                            Case "zh-CHS"
+                                MsgBox("输入的数据格式不对", MsgBoxStyle.Exclamation, Type)
+                            Case "zh-CHT"
+                                MsgBox("输入的数据格式不对", MsgBoxStyle.Exclamation, Type)
+                        End Select
                     End Try
 
                 Case 5 'ok
@@ -403,7 +410,7 @@ Partial Public Class Form1
                             MsgBox("傳輸中斷請檢測線路連接後重試!!!", MsgBoxStyle.Exclamation, Type)
                     End Select
 
-                    RSR232_SendCom(Asc("E"))
+                    If SerialPort1.IsOpen Then RSR232_SendCom(Asc("E"))
                     RSR232_OverTime_Exit()
                     Exit Sub
                 End If
@@ -434,7 +441,14 @@ Partial Public Class Form1
                         SerialPort1.PortName = COMToolStripMenuItem.ComboBox.Text.ToString
                         '打开串口
                         RSR232Time = RSR232_DELAY
-                        SerialPort1.Open()
+                        ' A port that cannot be opened is skipped: its countdown ends at the next
+                        ' tick, which counts one attempt and moves on to the next port.
+                        Try
+                            SerialPort1.Open()
+                        Catch ex As Exception
+                            RSR232Time = 1
+                            Exit Sub
+                        End Try
 
 
                         F_UART_RX_Stact0 = False

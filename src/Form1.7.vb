@@ -79,9 +79,9 @@ Partial Public Class Form1
         For Each ctrl1 As Control In control.Controls
             res.ApplyResources(ctrl1, ctrl1.Name)
             ApplyResouce(ctrl1, res)
-            ' ToolStrip items are not in Controls, so subclasses such as MenuStrip go through the
-            ' item overload to reach nested drop-downs.
-            If ctrl1.GetType.IsSubclassOf(GetType(ToolStrip)) Then
+            ' ToolStrip items are not in Controls, so every tool strip, MenuStrip included, goes
+            ' through the item overload to reach nested drop-downs.
+            If TypeOf ctrl1 Is ToolStrip Then
                 ApplyResouce(CType(ctrl1, ToolStrip), res)
             End If
             If TypeOf ctrl1 Is ComboBox Then

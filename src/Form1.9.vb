@@ -214,27 +214,27 @@ Partial Public Class Form1
         End If
 
         ' A combo column accepts only values already in its Items. A new tone is therefore added
-        ' to both columns, so either cell can hold it.
+        ' to both columns, so either cell can hold it, and the cell takes the normalised tone.
         If DataGridView1.CurrentCell.ColumnIndex = 2 Then '解码
-            If Column亚音频解码.Items.Contains(e.FormattedValue) = False Then
+            If Column亚音频解码.Items.Contains(CTCSSTemp_DLL) = False Then
                 Column亚音频解码.Items.Add(CTCSSTemp_DLL)
-                DataGridView1.Item("Column亚音频解码", KJ_DJ).Value = CTCSSTemp_DLL
-                If Column亚音频编码.Items.Contains(e.FormattedValue) = False Then
+                If Column亚音频编码.Items.Contains(CTCSSTemp_DLL) = False Then
                     Column亚音频编码.Items.Add(CTCSSTemp_DLL)
                 End If
 
             End If
+            DataGridView1.Item("Column亚音频解码", KJ_DJ).Value = CTCSSTemp_DLL
 
         End If
         If DataGridView1.CurrentCell.ColumnIndex = 3 Then '编码
             '如果没有添加到组合中，立即添加到组合中
-            If Column亚音频编码.Items.Contains(e.FormattedValue) = False Then
+            If Column亚音频编码.Items.Contains(CTCSSTemp_DLL) = False Then
                 Column亚音频编码.Items.Add(CTCSSTemp_DLL)
-                DataGridView1.Item("Column亚音频编码", KJ_DJ).Value = CTCSSTemp_DLL
-                If Column亚音频解码.Items.Contains(e.FormattedValue) = False Then
+                If Column亚音频解码.Items.Contains(CTCSSTemp_DLL) = False Then
                     Column亚音频解码.Items.Add(CTCSSTemp_DLL)
                 End If
             End If
+            DataGridView1.Item("Column亚音频编码", KJ_DJ).Value = CTCSSTemp_DLL
         End If
     End Sub
     ''' <summary>

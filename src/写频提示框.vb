@@ -3,11 +3,14 @@ Public Class 写频提示框
     ''' <summary>
     ''' Packs the window into the radio image and writes it from the channel table's start address.
     ''' The button stays disabled while the session runs, until Form1.CloseForm enables it, and at
-    ''' once when the port cannot be opened.
+    ''' once when a value does not pack or the port cannot be opened.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Button1.Enabled = False
-        Form1.Channel_Data_Write()
+        If Not Form1.Channel_Data_Write() Then
+            Button1.Enabled = True
+            Exit Sub
+        End If
         Form1.RSR232_Start(Asc("W"), C_CHSaveTabAddress \ 256, C_CHSaveTabAddress Mod 256)
         If F_COM_TrueOrFlase Then Button1.Enabled = True
     End Sub

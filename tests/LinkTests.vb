@@ -52,19 +52,53 @@ Public Class LinkTests
     End Sub
 
     <Fact>
-    Public Sub APortThatCannotBeOpenedIsReportedAndTheDialogStaysUsable()
-        Dim f = Start()
-        UsePort(f, "/tmp/jalrador-no-such-port")
+    Public Sub AWriteStopsAtAValueThatDoesNotFitItsByteAndAtAPortThatCannotBeOpened()
         Dim Usable As Boolean
-        Assert.Equal({"Can not open serial port, check whether the port is occupied by other programs!!!"},
-                     Answering(Sub() f.写频WToolStripMenuItem.PerformClick(), OnDialog:=
+        Dim Write = Function(Job As Action) Answering(Job, OnDialog:=
                         Sub(d)
                             Dim Start As Button = d.Controls("Button1")
                             Start.PerformClick()
                             Usable = Start.Enabled
                             d.Close()
-                        End Sub))
+                        End Sub)
+        Dim f = Start()
+        UsePort(f, "/tmp/jalrador-no-such-port")
+        f.ComboBox主机发码间隔.Text = "256"
+        Assert.Equal({"Input data format is wrong"}, Write(Sub() f.写频WToolStripMenuItem.PerformClick()))
         Assert.True(Usable)
+        ' The calibration boxes are still empty, which only the engineering write sends.
+        f.ComboBox主机发码间隔.Text = f.ComboBox主机发码间隔.Items(0)
+        Usable = False
+        Assert.Equal({"Can not open serial port, check whether the port is occupied by other programs!!!"}, Write(Sub() f.写频WToolStripMenuItem.PerformClick()))
+        Assert.True(Usable)
+        Dim g = Engineering("/tmp/jalrador-no-such-port")
+        Assert.Equal({"Input data format is wrong"}, Write(Sub() g.Button参数写频.PerformClick()))
+    End Sub
+
+    <Fact>
+    Public Sub AReadThatTheWindowCannotShowSaysSo()
+        Using Radio As New Radio()
+            Dim f = Start()
+            UsePort(f, Radio.Port)
+            Assert.Empty(Transfer(Sub() f.写频WToolStripMenuItem.PerformClick()))
+            ' 扫描恢复 is stored as its list index.
+            Radio.Poke(&H4138, 200)
+            Assert.Equal({"Input data format is wrong"}, Transfer(Sub() f.读频RToolStripMenuItem.PerformClick()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ATimedOutSessionSkipsAListedPortThatCannotBeOpenedOnItsWayToTheRadio()
+        Using Silent As New Radio(Silent:=True), Radio As New Radio()
+            Dim f = Start()
+            Dim Box = f.COMToolStripMenuItem.ComboBox
+            Box.Items.Clear()
+            Box.Items.AddRange({Silent.Port, "/tmp/jalrador-no-such-port", Radio.Port})
+            UsePort(f, Silent.Port)
+            Assert.Empty(Transfer(Sub() f.读频RToolStripMenuItem.PerformClick()))
+            Assert.Equal("STANDIN V1.0", f.ToolStripStatusLabel版本.Text)
+            Assert.Equal(Radio.Port, f.ToolStripStatusLabel端口.Text)
+        End Using
     End Sub
 
     <Fact>
@@ -76,6 +110,12 @@ Public Class LinkTests
         f.COMToolStripMenuItem.PerformClick()
         Assert.DoesNotContain("GONE", Box.Items.Cast(Of String))
         Assert.Equal(0, Box.SelectedIndex)
+        ' A port that went before the chosen one leaves the chosen one chosen.
+        Dim Chosen = Box.Text
+        Box.Items.Insert(0, "GONE")
+        Box.SelectedIndex = 1
+        f.COMToolStripMenuItem.PerformClick()
+        Assert.Equal(Chosen, Box.Text)
         UsePort(f, "/tmp/jalrador-typed")
         Assert.Equal("/tmp/jalrador-typed", f.SerialPort1.PortName)
         Assert.Equal("/tmp/jalrador-typed", f.ToolStripStatusLabel端口.Text)

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' A radio for one test: a pseudo-terminal pair standing in for the cable, and the radio stand-in of
-''' stubs/ at its far end, keeping its memory in a file of its own.
+''' stubs/ at its far end, keeping its memory in a file of its own; with Silent, a cable that opens
+''' and no radio at its far end.
 ''' </summary>
 Friend NotInheritable Class Radio
     Implements IDisposable
@@ -16,10 +17,21 @@ Friend NotInheritable Class Radio
     End Property
     Dim Cable, StandIn As Process
 
-    Sub New()
+    Sub New(Optional ByVal Silent As Boolean = False)
         Directory.CreateDirectory(Folder)
         Cable = Process.Start("socat", String.Format("pty,raw,echo=0,link={0} pty,raw,echo=0,link={1}", Port, Path.Combine(Folder, "radio")))
         WaitUntil(Function() File.Exists(Port) AndAlso File.Exists(Path.Combine(Folder, "radio")), 10)
+        If Not Silent Then Restart()
+    End Sub
+
+    ''' <summary>
+    ''' Sets one byte of the radio's memory, as a radio holding what this program does not write, and
+    ''' restarts the radio on it.
+    ''' </summary>
+    Sub Poke(ByVal Address As Integer, ByVal Value As Byte)
+        Dim Kept = File.ReadAllBytes(Path.Combine(Folder, "memory"))
+        Kept(Address - &H4000) = Value
+        File.WriteAllBytes(Path.Combine(Folder, "memory"), Kept)
         Restart()
     End Sub
 
