@@ -9,8 +9,8 @@ Partial Public Class Form1
     ''' Packs the channel grid, DTMF list, options and calibration values into Channel_Data_Byte,
     ''' then stamps the time. Any value that fails to convert inside the Try stops packing at that
     ''' point: the input format message is shown and False returned, so the caller writes nothing.
-    ''' Only the engineering write sends the calibration block from &amp;H4370, so for any other write
-    ''' a value there that fails leaves True.
+    ''' Only the engineering write sends the calibration block from &amp;H4370; any other write still
+    ''' gets True when the failing value is there.
     ''' </summary>
     Function Channel_Data_Write() As Boolean
         Dim i, j, width As Integer
