@@ -102,11 +102,6 @@ Partial Public Class Form1
                     res.ApplyResources(CType(ctrl1, DataGridView).Columns(i), CType(ctrl1, DataGridView).Columns(i).Name)
                 Next
             End If
-            If TypeOf ctrl1 Is ToolStrip Then
-                For i = 0 To CType(ctrl1, ToolStrip).Items.Count - 1
-                    res.ApplyResources(CType(ctrl1, ToolStrip).Items(i), CType(ctrl1, ToolStrip).Items(i).Name)
-                Next
-            End If
         Next
     End Sub
     Private Shared Sub ApplyResouce(ByVal toolstrip As ToolStrip, ByVal resources As ComponentResourceManager)
