@@ -1,6 +1,3 @@
-Imports System.IO.Ports
-Imports System.Threading '计时器类
-Imports Microsoft.Win32
 Imports System.Text
 Partial Public Class Form1
     Inherits Form

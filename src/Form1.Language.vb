@@ -1,11 +1,4 @@
-Imports System
-Imports System.CodeDom.Compiler
-Imports System.Text
-Imports System.Threading
-Imports System.Globalization
-Imports System.Resources
 Imports System.ComponentModel
-Imports System.Drawing.Imaging
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports System.Threading
 Imports System.Globalization
 Partial Public Class Form1

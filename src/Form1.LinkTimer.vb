@@ -1,5 +1,3 @@
-Imports System.IO.Ports
-Imports System.Text
 Imports System.Threading
 
 Partial Public Class Form1

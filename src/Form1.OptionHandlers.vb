@@ -1,12 +1,5 @@
 Option Explicit On
 
-Imports System.Resources
-Imports System
-Imports System.Windows.Forms
-Imports System.Data.OleDb
-Imports System.Math
-Imports System.IO.Ports
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

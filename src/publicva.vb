@@ -1,8 +1,5 @@
 Option Explicit On
 
-
-Imports System
-
 Module publicva
 
     ''' <summary>
