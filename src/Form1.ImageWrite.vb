@@ -63,22 +63,17 @@ Partial Public Class Form1
 
             '-------------------------------------------------------------
             POS = &H4130
-            Dim tmpdata As Date
             ' The year is stored high byte first, so 0x07xx is written as 07 then xx.
             a = BitConverter.GetBytes(Now.Year)
             Channel_Data_Byte(POS) = a(1)
             Channel_Data_Byte(POS + 1) = a(0)
-            tmpdata = Now()
-            a = BitConverter.GetBytes(tmpdata.Month)
+            a = BitConverter.GetBytes(Now.Month)
             Channel_Data_Byte(POS + 2) = a(0)
-            tmpdata = Now()
-            a = BitConverter.GetBytes(tmpdata.Day)
+            a = BitConverter.GetBytes(Now.Day)
             Channel_Data_Byte(POS + 3) = a(0)
-            tmpdata = Now()
-            a = BitConverter.GetBytes(tmpdata.Hour)
+            a = BitConverter.GetBytes(Now.Hour)
             Channel_Data_Byte(POS + 4) = a(0)
-            tmpdata = Now()
-            a = BitConverter.GetBytes(tmpdata.Minute)
+            a = BitConverter.GetBytes(Now.Minute)
             Channel_Data_Byte(POS + 5) = a(0)
             Channel_Data_Byte(POS + 6) = 0
 
@@ -236,7 +231,7 @@ Partial Public Class Form1
                 Channel_Data_Byte(POS + 15) = 0
             Else
                 Get_DTMFCode(POS + 5, TextBox遥晕.Text)
-                Channel_Data_Byte(POS + 15) = TextBox遥晕.Text.ToString.Length
+                Channel_Data_Byte(POS + 15) = TextBox遥晕.Text.Length
             End If
 
             ' The kill code runs from byte 0 with its length at byte 10. The activation code runs
@@ -246,13 +241,13 @@ Partial Public Class Form1
                 Channel_Data_Byte(POS + 10) = 0
             Else
                 Get_DTMFCode(POS + 0, TextBox遥毙.Text)
-                Channel_Data_Byte(POS + 10) = TextBox遥毙.Text.ToString.Length
+                Channel_Data_Byte(POS + 10) = TextBox遥毙.Text.Length
             End If
             If TextBox激活.Text = "" Then
                 Channel_Data_Byte(POS + 10 + 11) = 0
             Else
                 Get_DTMFCode(POS + 11, TextBox激活.Text)
-                Channel_Data_Byte(POS + 10 + 11) = TextBox激活.Text.ToString.Length
+                Channel_Data_Byte(POS + 10 + 11) = TextBox激活.Text.Length
             End If
             POS = &H42F0
             If TextBoxPTTID码.Text = "" Then
@@ -260,7 +255,7 @@ Partial Public Class Form1
             Else
                 ' The PTT ID code starts at byte 1 and its length is at byte 11.
                 Get_DTMFCode(POS + 1, TextBoxPTTID码.Text)
-                Channel_Data_Byte(POS + 11) = TextBoxPTTID码.Text.ToString.Length
+                Channel_Data_Byte(POS + 11) = TextBoxPTTID码.Text.Length
             End If
 
             POS = &H4310

@@ -11,7 +11,6 @@ Partial Public Class Form1
 
         Dim i As Integer
         Dim j As Integer
-        Dim Msg_Data(16) As Byte
 
         j = 0
 
@@ -436,7 +435,7 @@ Partial Public Class Form1
                         COMToolStripMenuItem.ComboBox.SelectedIndex = COM_SelectIndex
                         ToolStripStatusLabel端口.Text = COMToolStripMenuItem.ComboBox.Text
 
-                        SerialPort1.PortName = COMToolStripMenuItem.ComboBox.Text.ToString
+                        SerialPort1.PortName = COMToolStripMenuItem.ComboBox.Text
                         '打开串口
                         RSR232Time = RSR232_DELAY
                         ' A port that cannot be opened is skipped: its countdown ends at the next

@@ -8,9 +8,7 @@ Partial Public Class Form1
 
         '纵向缩小
         Dim al As Double
-        Dim MyRec As Rectangle
         Dim Mysize As New Size
-        Dim MyPoint As New Point
 
         Mysize = Me.Size
         al = 1
@@ -157,7 +155,6 @@ Partial Public Class Form1
         Dim F_XXXX_SAVE, FX_XXXX_SAVE As Integer
         Dim ex As System.Exception
         Dim i As Integer
-        Dim t_language As String
         iCurrentRowIndex = Me.DataGridView1.CurrentCell.RowIndex
 
         Try
@@ -173,8 +170,7 @@ Partial Public Class Form1
             RF_F = CInt(strTemp * 100000)                                                        '将带小数的浮点数转换为整数（计算方便）
         Catch ex
 
-            t_language = Language
-            Select Case t_language
+            Select Case Language
 
                 Case "en"
                     MsgBox("Input data format is wrong", MsgBoxStyle.Exclamation, Type)
@@ -225,8 +221,7 @@ Partial Public Class Form1
             Me.DataGridView1.Item(Rx_or_Tx_freq, iCurrentRowIndex).Value = String.Format("{0:000.00000}", RF_F / 100000)
         Else
 
-            t_language = Language
-            Select Case t_language
+            Select Case Language
 
                 Case "en"
                     MsgBox("In the receiving frequency and transmitting frequency enter multiple 5K and 6.25K, and between the maximum and minimum!!!", MsgBoxStyle.Exclamation, Type)
@@ -458,8 +453,6 @@ Partial Public Class Form1
         Dim tbox12 As DataGridViewComboBoxEditingControl
 
         If DataGridView1.CurrentCell.ColumnIndex < 2 Then
-            tbox11 = New DataGridViewTextBoxEditingControl
-            tbox11 = e.Control
             tbox11 = e.Control
             RemoveHandler tbox11.KeyPress, AddressOf Cells_KeyPress
             AddHandler tbox11.KeyPress, AddressOf Cells_KeyPress
@@ -470,8 +463,6 @@ Partial Public Class Form1
             tbox.DropDownStyle = ComboBoxStyle.DropDown
             tbox.MaxLength = 5
 
-            tbox12 = New DataGridViewComboBoxEditingControl
-            tbox12 = e.Control
             tbox12 = e.Control
             RemoveHandler tbox12.KeyPress, AddressOf Cells_KeyPress
             AddHandler tbox12.KeyPress, AddressOf Cells_KeyPress
@@ -545,8 +536,6 @@ Partial Public Class Form1
         Dim tbox11 As DataGridViewTextBoxEditingControl
 
         If DataGridView2.CurrentCell.ColumnIndex = 1 Then
-            tbox11 = New DataGridViewTextBoxEditingControl
-            tbox11 = e.Control
             tbox11 = e.Control
             RemoveHandler tbox11.KeyPress, AddressOf Cells11_KeyPress
             AddHandler tbox11.KeyPress, AddressOf Cells11_KeyPress

@@ -94,7 +94,7 @@ Partial Public Class Form1
         Try
             ' If SerialPort1 rejects the name, COM1 is used instead, so PortName always holds some
             ' value after this handler runs.
-            SerialPort1.PortName = COMToolStripMenuItem.ComboBox.Text.ToString()
+            SerialPort1.PortName = COMToolStripMenuItem.ComboBox.Text
         Catch ex As Exception
             SerialPort1.PortName = "COM1"
         End Try

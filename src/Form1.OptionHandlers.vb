@@ -102,13 +102,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ComboBox机型_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox机型.SelectedIndexChanged
-        Dim JX_Tem As Integer = Me.ComboBox机型.SelectedIndex
-
         ' Parses the model text as a band such as "400-480": characters 0-2 are the low MHz and
         ' characters 4-6 the high MHz. Scaling by 100000 gives 400 -> 40000000 and 480 ->
         ' 48000000. Text shorter than 7 characters makes Substring throw.
-        Dim MaxFreq_TEM As Integer = CType(ComboBox机型.Text.ToString.Substring(4, 3) * 100000, Integer)
-        Dim MinFreq_TEM As Integer = CType(ComboBox机型.Text.ToString.Substring(0, 3) * 100000, Integer)
+        Dim MaxFreq_TEM As Integer = ComboBox机型.Text.Substring(4, 3) * 100000
+        Dim MinFreq_TEM As Integer = ComboBox机型.Text.Substring(0, 3) * 100000
 
         ' Picking a model with the same band changes nothing and shows no prompt.
         If MaxFreq_TEM = MaxFreq And MinFreq_TEM = MinFreq Then Exit Sub '如果数值未变，返回
@@ -138,7 +136,7 @@ Partial Public Class Form1
                 ' channel through Channel_Nop and ends the scan.
                 For P1 = 0 To CHANNELNUMBEL - 1
                     If "" <> DataGridView1.Item("Column接收频率", P1).Value Then
-                        Dim J As Double = CType(DataGridView1.Item("Column接收频率", P1).Value * 100000, Double)
+                        Dim J As Double = DataGridView1.Item("Column接收频率", P1).Value * 100000
                         If MaxFreq < J Or MinFreq > J Then
                             For P2 = 0 To CHANNELNUMBEL - 1
                                 Channel_Nop(P2)
