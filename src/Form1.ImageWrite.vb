@@ -32,28 +32,28 @@ Partial Public Class Form1
             If F_None Then
 
                 For j = 0 To 15
-                    Channel_Data_Byte(i * 16 + &H4030 + j) = &HFF
+                    Channel_Data_Byte(i * 16 + C_CHAddress + j) = &HFF
                 Next
 
                 ' Channel numbers passed here are 1-based.
-                CHStatus_Write(i + 1, "删除", &H4000)
+                CHStatus_Write(i + 1, "删除", C_CHSaveTabAddress)
             Else
-                Channel_Freq_Write(i * 16 + &H4030, DataGridView1.Item("Column接收频率", i).Value)
-                Channel_Freq_Write(i * 16 + &H4030 + 4, DataGridView1.Item("Column发射频率", i).Value)
-                CTCSS_DCS_Freq_Write(i * 16 + &H4030 + 8, DataGridView1.Item("Column亚音频解码", i).Value)
-                CTCSS_DCS_Freq_Write(i * 16 + &H4030 + 10, DataGridView1.Item("Column亚音频编码", i).Value)
+                Channel_Freq_Write(i * 16 + C_CHAddress, DataGridView1.Item("Column接收频率", i).Value)
+                Channel_Freq_Write(i * 16 + C_CHAddress + 4, DataGridView1.Item("Column发射频率", i).Value)
+                CTCSS_DCS_Freq_Write(i * 16 + C_CHAddress + 8, DataGridView1.Item("Column亚音频解码", i).Value)
+                CTCSS_DCS_Freq_Write(i * 16 + C_CHAddress + 10, DataGridView1.Item("Column亚音频编码", i).Value)
                 ' Byte 12 holds the squelch-mode index in the low bits and the busy-lockout index
                 ' from bit 3.
-                Channel_Data_Byte(i * 16 + &H4030 + 12) = Column静噪模式.Items.IndexOf(DataGridView1.Item("Column静噪模式", i).Value)
-                Channel_Data_Byte(i * 16 + &H4030 + 12) += Column繁忙禁发.Items.IndexOf(DataGridView1.Item("Column繁忙禁发", i).Value) << 3
+                Channel_Data_Byte(i * 16 + C_CHAddress + 12) = Column静噪模式.Items.IndexOf(DataGridView1.Item("Column静噪模式", i).Value)
+                Channel_Data_Byte(i * 16 + C_CHAddress + 12) += Column繁忙禁发.Items.IndexOf(DataGridView1.Item("Column繁忙禁发", i).Value) << 3
                 ' Byte 13 holds DTMF at bit 3, bandwidth at bit 4, power at bits 5-6 and scan at
                 ' bit 7. A power list longer than four items would run into the scan bit.
-                Channel_Data_Byte(i * 16 + &H4030 + 13) = ColumnDTMF.Items.IndexOf(DataGridView1.Item("ColumnDTMF", i).Value) << 3
-                Channel_Data_Byte(i * 16 + &H4030 + 13) += Column宽窄带.Items.IndexOf(DataGridView1.Item("Column宽窄带", i).Value) << 4
-                Channel_Data_Byte(i * 16 + &H4030 + 13) += Column发射功率.Items.IndexOf(DataGridView1.Item("Column发射功率", i).Value) << 5
-                Channel_Data_Byte(i * 16 + &H4030 + 13) += Column扫描添加.Items.IndexOf(DataGridView1.Item("Column扫描添加", i).Value) << 7
+                Channel_Data_Byte(i * 16 + C_CHAddress + 13) = ColumnDTMF.Items.IndexOf(DataGridView1.Item("ColumnDTMF", i).Value) << 3
+                Channel_Data_Byte(i * 16 + C_CHAddress + 13) += Column宽窄带.Items.IndexOf(DataGridView1.Item("Column宽窄带", i).Value) << 4
+                Channel_Data_Byte(i * 16 + C_CHAddress + 13) += Column发射功率.Items.IndexOf(DataGridView1.Item("Column发射功率", i).Value) << 5
+                Channel_Data_Byte(i * 16 + C_CHAddress + 13) += Column扫描添加.Items.IndexOf(DataGridView1.Item("Column扫描添加", i).Value) << 7
 
-                CHStatus_Write(i + 1, "添加", &H4000)
+                CHStatus_Write(i + 1, "添加", C_CHSaveTabAddress)
             End If
         Next
 

@@ -177,8 +177,8 @@ Partial Public Class Form1
                     ' Offsets: +0 receive frequency, +4 transmit frequency, +8 decode tone, +10
                     ' encode tone, +12 and +13 flag bytes.
                     For ii = 0 To CHANNELNUMBEL - 1
-                        DataGridView1("Column接收频率", ii).Value = Channel_Freq(ii * 16 + &H4030)
-                        DataGridView1("Column发射频率", ii).Value = Channel_Freq(ii * 16 + &H4030 + 4)
+                        DataGridView1("Column接收频率", ii).Value = Channel_Freq(ii * 16 + C_CHAddress)
+                        DataGridView1("Column发射频率", ii).Value = Channel_Freq(ii * 16 + C_CHAddress + 4)
 
                         F_None = False
                         ' A row counts as empty only when both frequencies come back as empty
@@ -192,19 +192,19 @@ Partial Public Class Form1
                         If (F_None = True) Then
                             Channel_Nop(ii)
                         Else
-                            DataGridView1("Column亚音频解码", ii).Value = CTCSSConfig(CTCSS_DCS_Freq(ii * 16 + &H4030 + 8))
-                            DataGridView1("Column亚音频编码", ii).Value = CTCSSConfig(CTCSS_DCS_Freq(ii * 16 + &H4030 + 10))
+                            DataGridView1("Column亚音频解码", ii).Value = CTCSSConfig(CTCSS_DCS_Freq(ii * 16 + C_CHAddress + 8))
+                            DataGridView1("Column亚音频编码", ii).Value = CTCSSConfig(CTCSS_DCS_Freq(ii * 16 + C_CHAddress + 10))
                             ' Each bit field is used directly as an item index, so every column's
                             ' item order must match the encoding. Byte 12 uses bits 0-2 for
                             ' squelch mode and bits 3-4 for busy lockout. Byte 13 uses bit 3 for
                             ' DTMF, bit 4 for bandwidth, bits 5-6 for power and bit 7 for scan
                             ' add.
-                            DataGridView1("Column静噪模式", ii).Value = Column静噪模式.Items.Item((Channel_Data_Byte(ii * 16 + &H4030 + 12) And (Bit0 Or Bit1 Or Bit2)))
-                            DataGridView1("Column繁忙禁发", ii).Value = Column繁忙禁发.Items.Item((Channel_Data_Byte(ii * 16 + &H4030 + 12) And (Bit3 Or Bit4)) >> 3)
-                            DataGridView1("ColumnDTMF", ii).Value = ColumnDTMF.Items.Item((Channel_Data_Byte(ii * 16 + &H4030 + 13) And Bit3) >> 3)
-                            DataGridView1("Column宽窄带", ii).Value = Column宽窄带.Items.Item((Channel_Data_Byte(ii * 16 + &H4030 + 13) And Bit4) >> 4)
-                            DataGridView1("Column发射功率", ii).Value = Column发射功率.Items.Item((Channel_Data_Byte(ii * 16 + &H4030 + 13) And (Bit5 Or Bit6)) >> 5)
-                            DataGridView1("Column扫描添加", ii).Value = Column扫描添加.Items.Item((Channel_Data_Byte(ii * 16 + &H4030 + 13) And Bit7) >> 7)
+                            DataGridView1("Column静噪模式", ii).Value = Column静噪模式.Items.Item((Channel_Data_Byte(ii * 16 + C_CHAddress + 12) And (Bit0 Or Bit1 Or Bit2)))
+                            DataGridView1("Column繁忙禁发", ii).Value = Column繁忙禁发.Items.Item((Channel_Data_Byte(ii * 16 + C_CHAddress + 12) And (Bit3 Or Bit4)) >> 3)
+                            DataGridView1("ColumnDTMF", ii).Value = ColumnDTMF.Items.Item((Channel_Data_Byte(ii * 16 + C_CHAddress + 13) And Bit3) >> 3)
+                            DataGridView1("Column宽窄带", ii).Value = Column宽窄带.Items.Item((Channel_Data_Byte(ii * 16 + C_CHAddress + 13) And Bit4) >> 4)
+                            DataGridView1("Column发射功率", ii).Value = Column发射功率.Items.Item((Channel_Data_Byte(ii * 16 + C_CHAddress + 13) And (Bit5 Or Bit6)) >> 5)
+                            DataGridView1("Column扫描添加", ii).Value = Column扫描添加.Items.Item((Channel_Data_Byte(ii * 16 + C_CHAddress + 13) And Bit7) >> 7)
 
                         End If
                     Next
