@@ -5,7 +5,7 @@ Partial Public Class Form1
 
     Public Sub WriteLine_Text(ByVal File_Name As String)
         Dim i As Integer = 0
-        Dim F_Credible As Boolean = False
+        Dim Channel_Empty As Boolean = False
         Dim strCurrent As String
         Dim writetext As StreamWriter
         Dim j As Integer
@@ -32,17 +32,17 @@ Partial Public Class Form1
             If "" = strCurrent Then
                 strCurrent = DataGridView1.Item("Column发射频率", i).Value
                 If "" = strCurrent Then
-                    F_Credible = True
+                    Channel_Empty = True
                 Else
-                    F_Credible = False
+                    Channel_Empty = False
                 End If
             Else
-                F_Credible = False
+                Channel_Empty = False
             End If
-            ' F_Credible is True only when both the receive and the transmit frequency are empty.
+            ' Channel_Empty is True only when both the receive and the transmit frequency are empty.
             ' A blank (Nothing) cell compares equal to "" in VB, so it counts as empty. Empty rows
             ' keep the raw cell values, so one file mixes two encodings by row.
-            If F_Credible Then
+            If Channel_Empty Then
                 writetext.WriteLine(DataGridView1.Item("Column接收频率", i).Value)
                 writetext.WriteLine(DataGridView1.Item("Column发射频率", i).Value)
                 writetext.WriteLine(DataGridView1.Item("Column亚音频解码", i).Value)

@@ -306,7 +306,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub ReadLine_Text(ByVal File_Name As String)
         Dim File_Chnum As Integer = 0
-        Dim SPK_OUT_Range As Boolean = False
+        Dim Channel_Empty As Boolean = False
 
         Dim V_String As String
         Dim V_String_1 As String
@@ -323,25 +323,25 @@ Partial Public Class Form1
                     DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
                     DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()
 
-                    ' SPK_OUT_Range is True only when both frequencies of this channel are empty. It
+                    ' Channel_Empty is True only when both frequencies of this channel are empty. It
                     ' is worked out again for every channel.
                     V_String = DataGridView1("Column接收频率", File_Chnum).Value
                     If "" = V_String Then
                         V_String = DataGridView1("Column发射频率", File_Chnum).Value
                         If "" = V_String Then
-                            SPK_OUT_Range = True
+                            Channel_Empty = True
                         Else
-                            SPK_OUT_Range = False
+                            Channel_Empty = False
                         End If
 
                     Else
-                        SPK_OUT_Range = False
+                        Channel_Empty = False
                     End If
 
                     ' For an unused channel, the eight option lines are copied as raw text without any
                     ' mapping. This keeps the line count at ten and avoids CInt on lines that may not
                     ' be numbers.
-                    If SPK_OUT_Range = True Then
+                    If Channel_Empty = True Then
                         DataGridView1("Column亚音频解码", File_Chnum).Value = ObjStream.ReadLine()
                         DataGridView1("Column亚音频编码", File_Chnum).Value = ObjStream.ReadLine()
                         DataGridView1("Column静噪模式", File_Chnum).Value = ObjStream.ReadLine()
@@ -524,17 +524,17 @@ Partial Public Class Form1
                     If "" = V_String Then
                         V_String = DataGridView1("Column发射频率", File_Chnum).Value
                         If "" = V_String Then
-                            SPK_OUT_Range = True
+                            Channel_Empty = True
                         Else
-                            SPK_OUT_Range = False
+                            Channel_Empty = False
                         End If
 
                     Else
-                        SPK_OUT_Range = False
+                        Channel_Empty = False
                     End If
 
                     ' Unused channels keep their raw text, so every channel still takes ten lines.
-                    If SPK_OUT_Range = True Then
+                    If Channel_Empty = True Then
                         DataGridView1("Column亚音频解码", File_Chnum).Value = ObjStream.ReadLine()
                         DataGridView1("Column亚音频编码", File_Chnum).Value = ObjStream.ReadLine()
                         DataGridView1("Column静噪模式", File_Chnum).Value = ObjStream.ReadLine()
