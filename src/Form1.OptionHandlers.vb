@@ -151,29 +151,29 @@ Partial Public Class Form1
     End Sub
 
     Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
-        Dim KJ_DJ As Integer = DataGridView1.CurrentCell.RowIndex
+        Dim iCurrentRowIndex As Integer = DataGridView1.CurrentCell.RowIndex
 
         ' Only column 2 (decode) and column 3 (encode) are checked. Other columns pass unchanged.
         If DataGridView1.CurrentCell.ColumnIndex <> 2 And DataGridView1.CurrentCell.ColumnIndex <> 3 Then Exit Sub
         ' An empty value, or the entry at index 0 of the encode list, is accepted as it is.
         If e.FormattedValue = "" Or Column亚音频编码.Items.IndexOf(e.FormattedValue) = 0 Then Exit Sub
 
-        Dim CTCSSTemp_DLL As String
+        Dim CTCSSTemp As String
         Dim C_TempValue As Double
         ' DCS input must be 5 characters, start with D and end with N or I, e.g. "D023N". Any
         ' other D-prefixed text returns without the value being added to the lists.
         If e.FormattedValue.Substring(0, 1) = "D" Then
-            CTCSSTemp_DLL = e.FormattedValue
+            CTCSSTemp = e.FormattedValue
 
-            If CTCSSTemp_DLL.Length <> 5 Then
+            If CTCSSTemp.Length <> 5 Then
 
                 Return
             Else
-                If CTCSSTemp_DLL.Substring(0, 1) <> "D" Then
+                If CTCSSTemp.Substring(0, 1) <> "D" Then
 
                     Return
                 Else
-                    If CTCSSTemp_DLL.Substring(4, 1) = "N" Or CTCSSTemp_DLL.Substring(4, 1) = "I" Then
+                    If CTCSSTemp.Substring(4, 1) = "N" Or CTCSSTemp.Substring(4, 1) = "I" Then
 
                     Else
                         Return
@@ -194,38 +194,38 @@ Partial Public Class Form1
             End Try
             ' Only 15 to 254.1 Hz is registered. Anything outside that range returns here.
             If C_TempValue > 254.1 Or C_TempValue < 15 Then
-                CTCSSTemp_DLL = Column亚音频解码.Items(0)
+                CTCSSTemp = Column亚音频解码.Items(0)
                 Return
             End If
 
             ' Normalises to one decimal place, so 100 becomes "100.0" and 88.5 stays "88.5". This
             ' lets equal tones match the same list entry.
-            CTCSSTemp_DLL = String.Format("{0:###.0}", C_TempValue)
+            CTCSSTemp = String.Format("{0:###.0}", C_TempValue)
 
         End If
 
         ' A combo column accepts only values already in its Items. A new tone is therefore added
         ' to both columns, so either cell can hold it, and the cell takes the normalised tone.
         If DataGridView1.CurrentCell.ColumnIndex = 2 Then '解码
-            If Column亚音频解码.Items.Contains(CTCSSTemp_DLL) = False Then
-                Column亚音频解码.Items.Add(CTCSSTemp_DLL)
-                If Column亚音频编码.Items.Contains(CTCSSTemp_DLL) = False Then
-                    Column亚音频编码.Items.Add(CTCSSTemp_DLL)
+            If Column亚音频解码.Items.Contains(CTCSSTemp) = False Then
+                Column亚音频解码.Items.Add(CTCSSTemp)
+                If Column亚音频编码.Items.Contains(CTCSSTemp) = False Then
+                    Column亚音频编码.Items.Add(CTCSSTemp)
                 End If
 
             End If
-            DataGridView1.Item("Column亚音频解码", KJ_DJ).Value = CTCSSTemp_DLL
+            DataGridView1.Item("Column亚音频解码", iCurrentRowIndex).Value = CTCSSTemp
 
         End If
         If DataGridView1.CurrentCell.ColumnIndex = 3 Then '编码
             '如果没有添加到组合中，立即添加到组合中
-            If Column亚音频编码.Items.Contains(CTCSSTemp_DLL) = False Then
-                Column亚音频编码.Items.Add(CTCSSTemp_DLL)
-                If Column亚音频解码.Items.Contains(CTCSSTemp_DLL) = False Then
-                    Column亚音频解码.Items.Add(CTCSSTemp_DLL)
+            If Column亚音频编码.Items.Contains(CTCSSTemp) = False Then
+                Column亚音频编码.Items.Add(CTCSSTemp)
+                If Column亚音频解码.Items.Contains(CTCSSTemp) = False Then
+                    Column亚音频解码.Items.Add(CTCSSTemp)
                 End If
             End If
-            DataGridView1.Item("Column亚音频编码", KJ_DJ).Value = CTCSSTemp_DLL
+            DataGridView1.Item("Column亚音频编码", iCurrentRowIndex).Value = CTCSSTemp
         End If
     End Sub
     ''' <summary>
