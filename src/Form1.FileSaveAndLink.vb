@@ -192,7 +192,7 @@ Partial Public Class Form1
     Public Sub RSR232_Start(ByVal com As Byte, ByVal page As Byte, ByVal add As Byte)
         ' The flag is False for a started session and True only when the port could not be opened.
         ' In that case the Exit Sub below leaves every other link variable unchanged.
-        F_COM_TrueOrFlase = False
+        F_COM_OpenFailed = False
         Try
             If SerialPort1.IsOpen = False Then
                 SerialPort1.Open()
@@ -208,7 +208,7 @@ Partial Public Class Form1
                 Case "zh-CHT"
                     MsgBox("無法打開串口，請檢查端口是否被其它程序占用!!!", MsgBoxStyle.Exclamation, Type)
             End Select
-            F_COM_TrueOrFlase = True
+            F_COM_OpenFailed = True
 
             Exit Sub
         End Try

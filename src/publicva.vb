@@ -12,7 +12,7 @@ Module publicva
     ''' </summary>
     Public Type As String = "IXRIRA-19"              '标准版主音
     Public RSR232Time As Integer                 '通信用的时间
-    Public F_COM_TrueOrFlase As Boolean = False  '通信软件使能
+    Public F_COM_OpenFailed As Boolean = False  '通信软件使能
     Public F_RSR232_End As Boolean = False       '通信结束 
     Public F_None As Boolean = False
     Public SerialNumber As String                '计算机序列号

@@ -12,7 +12,7 @@ Public Class 写频提示框
             Exit Sub
         End If
         Form1.RSR232_Start(Asc("W"), C_CHSaveTabAddress \ 256, C_CHSaveTabAddress Mod 256)
-        If F_COM_TrueOrFlase Then Button1.Enabled = True
+        If F_COM_OpenFailed Then Button1.Enabled = True
     End Sub
 
     ''' <summary>

@@ -7,7 +7,7 @@ Public Class 读频提示框
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Button1.Enabled = False
         Form1.RSR232_Start(Asc("R"), C_CHSaveTabAddress \ 256, C_CHSaveTabAddress Mod 256)
-        If F_COM_TrueOrFlase Then Button1.Enabled = True
+        If F_COM_OpenFailed Then Button1.Enabled = True
     End Sub
 
     ''' <summary>
