@@ -224,8 +224,8 @@ Partial Public Class Form1
         ' rounded, not truncated. Page 1, add 32 gives 288 / RSR232_BYTE.
         ChannelNo = (page * 256 + add) / RSR232_BYTE
         JianDouValue = 0
-        RSR232Stact = 0
-        F_UART_RX_Stact0 = False
+        RSR232State = 0
+        F_UART_RX_State0 = False
         UART_RX_Index = 0
         RSR232Com = com
         RSR232Page = page
@@ -233,28 +233,28 @@ Partial Public Class Form1
         RSR232ByteJS = RSR232_BYTE
         Rsr232Received_JS = 1
         ' The password is read from the text box at each start, before the handshake is sent.
-        GetWriteParrword()
+        GetWritePassword()
 
         ' F_UARTExit is cleared just before the first bytes go out.
         F_UARTExit = False
-        rsr232_Send_Fist()
+        RSR232_Send_First()
     End Sub
-    Public Sub rsr232_Send_Fist()
+    Public Sub RSR232_Send_First()
         ' While DiscardNull is True, SerialPort drops every received 0x00 byte, so zero bytes from
         ' the radio never reach the input buffer. RSR232_Exit sets it back to False. Mono has no
         ' DiscardNull and throws NotImplementedException, which leaves the port as it is.
         Try : SerialPort1.DiscardNull = True : Catch ex As NotImplementedException : End Try
 
-        ' The handshake is always these 8 bytes, so Rsr232SendBuffe must hold at least 8.
-        Rsr232SendBuffe(0) = &H6
-        Rsr232SendBuffe(1) = &H4C  'L
-        Rsr232SendBuffe(2) = &H49  'I
-        Rsr232SendBuffe(3) = &H53  'S
-        Rsr232SendBuffe(4) = &H48    'H
-        Rsr232SendBuffe(5) = &H45  'E
-        Rsr232SendBuffe(6) = &H4E
-        Rsr232SendBuffe(7) = &H47
-        SerialPort1.Write(Rsr232SendBuffe, 0, 8)
+        ' The handshake is always these 8 bytes, so Rsr232SendBuffer must hold at least 8.
+        Rsr232SendBuffer(0) = &H6
+        Rsr232SendBuffer(1) = &H4C  'L
+        Rsr232SendBuffer(2) = &H49  'I
+        Rsr232SendBuffer(3) = &H53  'S
+        Rsr232SendBuffer(4) = &H48    'H
+        Rsr232SendBuffer(5) = &H45  'E
+        Rsr232SendBuffer(6) = &H4E
+        Rsr232SendBuffer(7) = &H47
+        SerialPort1.Write(Rsr232SendBuffer, 0, 8)
     End Sub
     Public Sub RSR232_OverTime_Exit()
         RSR232_Exit()
@@ -271,8 +271,8 @@ Partial Public Class Form1
     ''' Sends the single byte CloseCom, overwriting slot 0 of the shared send buffer.
     ''' </summary>
     Public Sub RSR232_SendCom(ByVal CloseCom As Byte)
-        Rsr232SendBuffe(0) = CloseCom
-        SerialPort1.Write(Rsr232SendBuffe, 0, 1)
+        Rsr232SendBuffer(0) = CloseCom
+        SerialPort1.Write(Rsr232SendBuffer, 0, 1)
     End Sub
     Public Sub RSR232_Exit()
         ' Timer1 is stopped first; RSR232_Start enables it again for the next session.
@@ -280,7 +280,7 @@ Partial Public Class Form1
         F_RSR232_End = False
         RSR232Time = RSR232_DELAY
         Time_Count = 0
-        RSR232Stact = 0
+        RSR232State = 0
         RSR232Page = 0
         RSR232Add = 0
         Rsr232Received_JS = 1
@@ -297,8 +297,8 @@ Partial Public Class Form1
             End Try
         End If
     End Sub
-    Public Sub GetWriteParrword()
-        UARTParrword = TextBox写频密码.Text
+    Public Sub GetWritePassword()
+        UARTPassword = TextBox写频密码.Text
     End Sub
     ''' <summary>
     ''' Advances the memory address by RSR232ByteJS and sets F_RSR232_End once the new address

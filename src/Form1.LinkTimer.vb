@@ -413,7 +413,7 @@ Partial Public Class Form1
                 End If
 
 
-                Select Case (RSR232Stact)
+                Select Case (RSR232State)
                     Case 0
                         Try : SerialPort1.DiscardNull = True : Catch ex As NotImplementedException : End Try
 
@@ -448,11 +448,11 @@ Partial Public Class Form1
                         End Try
 
 
-                        F_UART_RX_Stact0 = False
+                        F_UART_RX_State0 = False
 
-                        RSR232Stact = 0
+                        RSR232State = 0
 
-                        rsr232_Send_Fist()
+                        RSR232_Send_First()
 
                     Case Else
                         ' Outside stage 0 a timeout does not switch ports. It re-arms the
@@ -463,18 +463,18 @@ Partial Public Class Form1
                 End Select
 
 
-            ElseIf RSR232Stact = 0 Then
+            ElseIf RSR232State = 0 Then
 
-                ' The opening send repeats every 128 ticks until a reply sets F_UART_RX_Stact0.
+                ' The opening send repeats every 128 ticks until a reply sets F_UART_RX_State0.
                 If (Time_Count >= 128) Then
                     Time_Count = 0
 
-                    If Not F_UART_RX_Stact0 Then
-                        rsr232_Send_Fist()
+                    If Not F_UART_RX_State0 Then
+                        RSR232_Send_First()
                     End If
                 End If
 
-            ElseIf RSR232Stact = 3 Then
+            ElseIf RSR232State = 3 Then
 
                 ' Stage 3 only refreshes the progress display; completion is handled by the
                 ' F_RSR232_End branch.

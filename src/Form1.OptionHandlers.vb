@@ -249,7 +249,7 @@ Partial Public Class Form1
 
         F_Debugging = False
         UARTCom = &H82
-        UARTNewParrword = TextBox写频新密码.Text
+        UARTNewPassword = TextBox写频新密码.Text
         DataGridView1.EndEdit()
         DataGridView2.EndEdit()
         写频提示框.ShowDialog()

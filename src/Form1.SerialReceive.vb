@@ -12,28 +12,28 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub RSR232_Receive()
         Do While SerialPort1.IsOpen AndAlso Not F_RSR232_End AndAlso SerialPort1.BytesToRead > 0
-            Rsr232ReceivedBuffe(UART_RX_Index) = SerialPort1.ReadByte()
+            Rsr232ReceivedBuffer(UART_RX_Index) = SerialPort1.ReadByte()
             UART_RX_Index += 1
-            If RSR232Stact <> 3 Then
+            If RSR232State <> 3 Then
                 UART_RX_Index = 0
-                If Rsr232ReceivedBuffe(0) = &H6 Then
-                    F_UART_RX_Stact0 = True
+                If Rsr232ReceivedBuffer(0) = &H6 Then
+                    F_UART_RX_State0 = True
                     RSR232Time = RSR232_DELAY
-                    If RSR232Stact = 0 Then
-                        RSR232Stact = 1
-                        RSR232_SendParrword()
+                    If RSR232State = 0 Then
+                        RSR232State = 1
+                        RSR232_SendPassword()
                     Else
-                        RSR232Stact = 3
+                        RSR232State = 3
                         RSR232_SendBlock()
                     End If
                 End If
             ElseIf RSR232Com = Asc("W") Then
                 UART_RX_Index = 0
-                If Rsr232ReceivedBuffe(0) = &H6 Then RSR232_NextBlock("写频")
+                If Rsr232ReceivedBuffer(0) = &H6 Then RSR232_NextBlock("写频")
             ElseIf UART_RX_Index = 4 + RSR232ByteJS Then
                 UART_RX_Index = 0
-                If Rsr232ReceivedBuffe(0) = Asc("W") And Rsr232ReceivedBuffe(1) = RSR232Page And Rsr232ReceivedBuffe(2) = RSR232Add Then
-                    Array.Copy(Rsr232ReceivedBuffe, 4, Channel_Data_Byte, RSR232Page * 256 + RSR232Add, RSR232ByteJS)
+                If Rsr232ReceivedBuffer(0) = Asc("W") And Rsr232ReceivedBuffer(1) = RSR232Page And Rsr232ReceivedBuffer(2) = RSR232Add Then
+                    Array.Copy(Rsr232ReceivedBuffer, 4, Channel_Data_Byte, RSR232Page * 256 + RSR232Add, RSR232ByteJS)
                     RSR232_NextBlock("读频")
                 End If
             End If
@@ -44,11 +44,11 @@ Partial Public Class Form1
     ''' Sends UARTCom, then the write password as its length and its bytes; for &amp;H82 the new
     ''' password follows the same way.
     ''' </summary>
-    Public Sub RSR232_SendParrword()
+    Public Sub RSR232_SendPassword()
         Dim Sent As New List(Of Byte) From {UARTCom}
-        For Each Parrword As String In If(UARTCom = &H82, {UARTParrword, UARTNewParrword}, {UARTParrword})
-            Sent.Add(Encoding.Default.GetByteCount(Parrword))
-            Sent.AddRange(Encoding.Default.GetBytes(Parrword))
+        For Each Password As String In If(UARTCom = &H82, {UARTPassword, UARTNewPassword}, {UARTPassword})
+            Sent.Add(Encoding.Default.GetByteCount(Password))
+            Sent.AddRange(Encoding.Default.GetBytes(Password))
         Next
         SerialPort1.Write(Sent.ToArray(), 0, Sent.Count)
     End Sub
@@ -58,15 +58,15 @@ Partial Public Class Form1
     ''' and the block's bytes from Channel_Data_Byte.
     ''' </summary>
     Public Sub RSR232_SendBlock()
-        Rsr232SendBuffe(0) = RSR232Com
-        Rsr232SendBuffe(1) = RSR232Page
-        Rsr232SendBuffe(2) = RSR232Add
-        Rsr232SendBuffe(3) = RSR232ByteJS
+        Rsr232SendBuffer(0) = RSR232Com
+        Rsr232SendBuffer(1) = RSR232Page
+        Rsr232SendBuffer(2) = RSR232Add
+        Rsr232SendBuffer(3) = RSR232ByteJS
         If RSR232Com = Asc("R") Then
-            SerialPort1.Write(Rsr232SendBuffe, 0, 4)
+            SerialPort1.Write(Rsr232SendBuffer, 0, 4)
         Else
-            Array.Copy(Channel_Data_Byte, RSR232Page * 256 + RSR232Add, Rsr232SendBuffe, 4, RSR232ByteJS)
-            SerialPort1.Write(Rsr232SendBuffe, 0, 4 + RSR232ByteJS)
+            Array.Copy(Channel_Data_Byte, RSR232Page * 256 + RSR232Add, Rsr232SendBuffer, 4, RSR232ByteJS)
+            SerialPort1.Write(Rsr232SendBuffer, 0, 4 + RSR232ByteJS)
         End If
     End Sub
 

@@ -21,21 +21,21 @@ Module publicva
     Public RSR232Com As Byte                     '通信类型
     Public RSR232_BYTE As Byte = 16
     Public RSR232_DELAY As Integer = 200
-    Public RSR232Stact As Integer = 0
+    Public RSR232State As Integer = 0
     Public Rsr232Received_JS As Integer = 1
     ''' <summary>
     ''' The bound is the upper index, so each buffer holds 101 bytes (0-100).
     ''' </summary>
-    Public Rsr232ReceivedBuffe(100) As Byte
-    Public Rsr232SendBuffe(100) As Byte
+    Public Rsr232ReceivedBuffer(100) As Byte
+    Public Rsr232SendBuffer(100) As Byte
     Public RSR232Page As Byte = 0
     Public RSR232Add As Byte = 0
     ''' <summary>
     ''' Starts equal to RSR232_BYTE, which is 16.
     ''' </summary>
     Public RSR232ByteJS As Byte = RSR232_BYTE
-    Public UARTParrword As String
-    Public UARTNewParrword As String = ""
+    Public UARTPassword As String
+    Public UARTNewPassword As String = ""
     Public Const C_CHAddress As Integer = &H4030
     ''' <summary>
     ''' C_CHAddress sits &amp;H30 (48) bytes above this address.
@@ -113,7 +113,7 @@ Module publicva
     Public F_Debugging As Boolean = False '在调试状态
 
     Public UART_RX_Index As Integer = 0
-    Public F_UART_RX_Stact0 As Boolean = False
+    Public F_UART_RX_State0 As Boolean = False
     Public F_UARTExit As Boolean = False
     ''' <summary>
     ''' Set to &amp;H80 or &amp;H82 before the read/write dialog is shown.
