@@ -27,7 +27,7 @@ Partial Public Class Form1
         ' The file has no keys: each value is one line in a fixed order, so the order and count of
         ' WriteLine calls below is the format. Inserting or moving a line shifts every later value
         ' for anything that reads the file back.
-        For i = 0 To CHANNELNUMBEL - 1
+        For i = 0 To CHANNELNUMBER - 1
             strCurrent = DataGridView1.Item("Column接收频率", i).Value
             If "" = strCurrent Then
                 strCurrent = DataGridView1.Item("Column发射频率", i).Value

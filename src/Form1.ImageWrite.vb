@@ -20,7 +20,7 @@ Partial Public Class Form1
         Next
         ' Each channel is a 16-byte record at &H4030 + i * 16. Bytes 0-3 hold RX, 4-7 TX, 8-9 the
         ' decode tone, 10-11 the encode tone, and 12-13 the packed flags.
-        For i = 0 To CHANNELNUMBEL - 1
+        For i = 0 To CHANNELNUMBER - 1
             F_None = False
             If "" = DataGridView1.Item("Column接收频率", i).Value Then
                 If "" = DataGridView1.Item("Column发射频率", i).Value Then

@@ -4,7 +4,7 @@ Partial Public Class Form1
 
     Private MaxFreq As Double = 47000000                 '设置扫描最大频率 
     Private MinFreq As Double = 40000000                 '设置扫描最小频率
-    Private CHANNELNUMBEL As Integer = 16                '设置RF通道1-16
+    Private CHANNELNUMBER As Integer = 16                '设置RF通道1-16
     Public F_Freq As Boolean = True                     '设置参数显示方式 频率（true）还是信道（flase）显示
     Private Bit0 As Byte = &H1  '0000_0001
     Private Bit1 As Byte = &H2  '0000_0010
@@ -67,15 +67,15 @@ Partial Public Class Form1
     ''' <summary>
     ''' Walks every child control depth-first and reapplies its resources by control name.
     ''' </summary>
-    Private Shared Sub ApplyResouce(ByVal control As Control, ByVal res As ComponentResourceManager)
+    Private Shared Sub ApplyResource(ByVal control As Control, ByVal res As ComponentResourceManager)
         Dim i As Integer = 0
         For Each ctrl1 As Control In control.Controls
             res.ApplyResources(ctrl1, ctrl1.Name)
-            ApplyResouce(ctrl1, res)
+            ApplyResource(ctrl1, res)
             ' ToolStrip items are not in Controls, so every tool strip, MenuStrip included, goes
             ' through the item overload to reach nested drop-downs.
             If TypeOf ctrl1 Is ToolStrip Then
-                ApplyResouce(CType(ctrl1, ToolStrip), res)
+                ApplyResource(CType(ctrl1, ToolStrip), res)
             End If
             If TypeOf ctrl1 Is ComboBox Then
                 For i = 0 To CType(ctrl1, ComboBox).Items.Count - 1
@@ -97,14 +97,14 @@ Partial Public Class Form1
             End If
         Next
     End Sub
-    Private Shared Sub ApplyResouce(ByVal toolstrip As ToolStrip, ByVal resources As ComponentResourceManager)
+    Private Shared Sub ApplyResource(ByVal toolstrip As ToolStrip, ByVal resources As ComponentResourceManager)
         If toolstrip.Items.Count > 0 Then
             For Each item As ToolStripItem In toolstrip.Items
-                ApplyResouce(item, resources)
+                ApplyResource(item, resources)
             Next item
         End If
     End Sub
-    Private Shared Sub ApplyResouce(ByVal item As ToolStripItem, ByVal resources As ComponentResourceManager)
+    Private Shared Sub ApplyResource(ByVal item As ToolStripItem, ByVal resources As ComponentResourceManager)
         resources.ApplyResources(item, item.Name)
 
         Dim toolStripDropDownItem As ToolStripDropDownItem = Nothing
@@ -113,7 +113,7 @@ Partial Public Class Form1
 
             If toolStripDropDownItem.DropDownItems.Count > 0 Then
                 For Each subItem As ToolStripItem In toolStripDropDownItem.DropDownItems
-                    ApplyResouce(subItem, resources)
+                    ApplyResource(subItem, resources)
                 Next subItem
             End If
         End If

@@ -40,7 +40,7 @@ Partial Public Class Form1
         ' Set after ApplyResources so the device type name appears in the caption instead of the
         ' localized resource title.
         Me.Text = publicva.Type
-        ApplyResouce(Me, resources)
+        ApplyResource(Me, resources)
 
         ' Reapplies the column's localized properties, such as its header text, before its items
         ' are read.
@@ -455,15 +455,15 @@ Partial Public Class Form1
         ' instead.
         resources = New System.ComponentModel.ComponentResourceManager(GetType(读频提示框))
         resources.ApplyResources(读频提示框, "$this")
-        ApplyResouce(读频提示框, resources)
+        ApplyResource(读频提示框, resources)
 
         resources = New System.ComponentModel.ComponentResourceManager(GetType(写频提示框))
         resources.ApplyResources(写频提示框, "$this")
-        ApplyResouce(写频提示框, resources)
+        ApplyResource(写频提示框, resources)
 
         resources = New System.ComponentModel.ComponentResourceManager(GetType(AboutBox关于))
         resources.ApplyResources(AboutBox关于, "$this")
-        ApplyResouce(AboutBox关于, resources)
+        ApplyResource(AboutBox关于, resources)
         ' Assigned after the resource pass so the resources cannot overwrite the device type shown
         ' as the product name.
         AboutBox关于.LabelProductName.Text = publicva.Type

@@ -176,7 +176,7 @@ Partial Public Class Form1
                     ' Channel records are 16 bytes from &H4030, so channel 2 starts at &H4050.
                     ' Offsets: +0 receive frequency, +4 transmit frequency, +8 decode tone, +10
                     ' encode tone, +12 and +13 flag bytes.
-                    For ii = 0 To CHANNELNUMBEL - 1
+                    For ii = 0 To CHANNELNUMBER - 1
                         DataGridView1("Column接收频率", ii).Value = Channel_Freq(ii * 16 + C_CHAddress)
                         DataGridView1("Column发射频率", ii).Value = Channel_Freq(ii * 16 + C_CHAddress + 4)
 

@@ -64,7 +64,7 @@ Partial Public Class Form1
 
         ' Row counts must be set before any code addresses rows by index. Type_Option_Reset clears
         ' rows 0 to 15 of DataGridView2, which relies on the 16 rows set here.
-        DataGridView1.RowCount = CHANNELNUMBEL                  '设置datagridview组件的行数
+        DataGridView1.RowCount = CHANNELNUMBER                  '设置datagridview组件的行数
         DataGridView2.RowCount = 16
 
         读频提示框.ProgressBar读频.Maximum = 4 * 16 * 16

@@ -218,14 +218,14 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Resets the radio options and then every channel from 0 to CHANNELNUMBEL - 1.
+    ''' Resets the radio options and then every channel from 0 to CHANNELNUMBER - 1.
     ''' </summary>
     Private Sub 新建NToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新建NToolStripMenuItem.Click
         DataGridView1.EndEdit()
         DataGridView2.EndEdit()
         Type_Option_Reset()
         Dim ii As Integer
-        For ii = 0 To CHANNELNUMBEL - 1
+        For ii = 0 To CHANNELNUMBER - 1
             Channel_Nop(ii)
         Next ii
     End Sub
@@ -317,9 +317,9 @@ Partial Public Class Form1
             Using ObjStream As StreamReader = File.OpenText(Application.StartupPath + "\信道表")
 
                 ' Each channel always takes ten lines whichever way they are read: receive frequency,
-                ' transmit frequency, and eight option lines. With CHANNELNUMBEL channels, the
-                ' settings start at line CHANNELNUMBEL × 10 + 1.
-                For File_Chnum = 0 To CHANNELNUMBEL - 1
+                ' transmit frequency, and eight option lines. With CHANNELNUMBER channels, the
+                ' settings start at line CHANNELNUMBER × 10 + 1.
+                For File_Chnum = 0 To CHANNELNUMBER - 1
                     DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
                     DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()
 
@@ -435,7 +435,7 @@ Partial Public Class Form1
                 ToolStripStatusLabel序列号.Text = ObjStream.ReadLine()
 
                 ' The DTMF table has exactly 16 rows, read as alias then code, which is 32 lines. This
-                ' count does not depend on CHANNELNUMBEL.
+                ' count does not depend on CHANNELNUMBER.
                 For File_Chnum = 0 To 15
                     DataGridView2("Column别名", File_Chnum).Value = ObjStream.ReadLine()
                     DataGridView2("ColumnDTMF码", File_Chnum).Value = ObjStream.ReadLine()
@@ -514,7 +514,7 @@ Partial Public Class Form1
             Using ObjStream As StreamReader = New StreamReader(File_Name)
                 ' This loop must stay line-for-line the same as the built-in branch, including the
                 ' unused-channel check and the OFF spellings.
-                For File_Chnum = 0 To CHANNELNUMBEL - 1
+                For File_Chnum = 0 To CHANNELNUMBER - 1
 
                     DataGridView1("Column接收频率", File_Chnum).Value = ObjStream.ReadLine()
                     DataGridView1("Column发射频率", File_Chnum).Value = ObjStream.ReadLine()

@@ -134,11 +134,11 @@ Partial Public Class Form1
                 ' Cell values are in MHz and are scaled like the limits, e.g. 446.00625 ->
                 ' 44600625. Empty cells are skipped. The first out-of-band channel clears every
                 ' channel through Channel_Nop and ends the scan.
-                For P1 = 0 To CHANNELNUMBEL - 1
+                For P1 = 0 To CHANNELNUMBER - 1
                     If "" <> DataGridView1.Item("Column接收频率", P1).Value Then
                         Dim J As Double = DataGridView1.Item("Column接收频率", P1).Value * 100000
                         If MaxFreq < J Or MinFreq > J Then
-                            For P2 = 0 To CHANNELNUMBEL - 1
+                            For P2 = 0 To CHANNELNUMBER - 1
                                 Channel_Nop(P2)
                             Next P2
                             Exit Sub

@@ -741,7 +741,7 @@ Partial Class Form1
     End Sub
 
     ''' <summary>
-    ''' Loads a ComboBox's items under the keys that ApplyResouce reapplies: "Name.Items", then
+    ''' Loads a ComboBox's items under the keys that ApplyResource reapplies: "Name.Items", then
     ''' "Name.Items1", "Name.Items2" and so on, up to the first key that is missing.
     ''' </summary>
     Private Shared Sub AddResourceItems(ByVal Box As ComboBox, ByVal resources As System.ComponentModel.ComponentResourceManager)
