@@ -82,7 +82,7 @@ Partial Public Class Form1
     ''' Stores a DTMF code one digit a byte from Address on: 0-9, A-D as &amp;HA-&amp;HD, * as &amp;HE and
     ''' # as &amp;HF, the values the group-code table uses. An empty code writes nothing.
     ''' </summary>
-    Sub Get_DTMFCode(ByVal Address As Integer, ByVal Code As String)
+    Sub DTMFCode_Write(ByVal Address As Integer, ByVal Code As String)
         If Code = "" Then Return
         For Each Digit As Char In Code.ToUpper()
             Channel_Data_Byte(Address) = "0123456789ABCD*#".IndexOf(Digit)
@@ -91,7 +91,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Reads back Length digits that Get_DTMFCode stores from Address on.
+    ''' Reads back Length digits that DTMFCode_Write stores from Address on.
     ''' </summary>
     Function Get_DTMF(ByVal Address As Integer, ByVal Length As Integer) As String
         Get_DTMF = ""

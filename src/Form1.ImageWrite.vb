@@ -181,7 +181,7 @@ Partial Public Class Form1
             ' list ends exactly at &H42C0.
             For i = 0 To 15
                 Channel_Data_Byte(i * 19 + POS) = i + 1
-                Get_DTMFCode(i * 19 + POS + 1, DataGridView2.Item("ColumnDTMF码", i).Value)
+                DTMFCode_Write(i * 19 + POS + 1, DataGridView2.Item("ColumnDTMF码", i).Value)
                 'DTMF号码选择
                 If DataGridView2.Item("ColumnDTMF码", i).Value = "" Then
                     Channel_Data_Byte(12 + i * 19 + POS) = &H0
@@ -230,7 +230,7 @@ Partial Public Class Form1
             If TextBox遥晕.Text = "" Then
                 Channel_Data_Byte(POS + 15) = 0
             Else
-                Get_DTMFCode(POS + 5, TextBox遥晕.Text)
+                DTMFCode_Write(POS + 5, TextBox遥晕.Text)
                 Channel_Data_Byte(POS + 15) = TextBox遥晕.Text.Length
             End If
 
@@ -240,13 +240,13 @@ Partial Public Class Form1
             If TextBox遥毙.Text = "" Then
                 Channel_Data_Byte(POS + 10) = 0
             Else
-                Get_DTMFCode(POS + 0, TextBox遥毙.Text)
+                DTMFCode_Write(POS + 0, TextBox遥毙.Text)
                 Channel_Data_Byte(POS + 10) = TextBox遥毙.Text.Length
             End If
             If TextBox激活.Text = "" Then
                 Channel_Data_Byte(POS + 10 + 11) = 0
             Else
-                Get_DTMFCode(POS + 11, TextBox激活.Text)
+                DTMFCode_Write(POS + 11, TextBox激活.Text)
                 Channel_Data_Byte(POS + 10 + 11) = TextBox激活.Text.Length
             End If
             POS = &H42F0
@@ -254,7 +254,7 @@ Partial Public Class Form1
                 Channel_Data_Byte(POS + 11) = 0
             Else
                 ' The PTT ID code starts at byte 1 and its length is at byte 11.
-                Get_DTMFCode(POS + 1, TextBoxPTTID码.Text)
+                DTMFCode_Write(POS + 1, TextBoxPTTID码.Text)
                 Channel_Data_Byte(POS + 11) = TextBoxPTTID码.Text.Length
             End If
 
