@@ -10,7 +10,7 @@ Partial Public Class Form1
     ''' gets True when the failing value is there.
     ''' </summary>
     Function Channel_Data_Write() As Boolean
-        Dim i, j, width As Integer
+        Dim i, j, delay As Integer
         Dim tp(16) As Byte
         Dim a() As Byte
         ' Clears indexes 0 through 20480 inclusive, so the buffer must hold at least 20481 bytes.
@@ -159,16 +159,16 @@ Partial Public Class Form1
             Channel_Data_Byte(POS + 2) = ComboBox双音码静音时间.Text
             ' Only the low two bytes of this Integer are stored, high byte first. The value 1000
             ' becomes 03 E8, and anything above 65535 loses its upper bytes.
-            width = ComboBox首位码延时时间.Text
-            a = BitConverter.GetBytes(width)
+            delay = ComboBox首位码延时时间.Text
+            a = BitConverter.GetBytes(delay)
             Channel_Data_Byte(POS + 3) = a(1)
             Channel_Data_Byte(POS + 4) = a(0)
-            width = ComboBox预载波时间.Text
-            a = BitConverter.GetBytes(width)
+            delay = ComboBox预载波时间.Text
+            a = BitConverter.GetBytes(delay)
             Channel_Data_Byte(POS + 5) = a(1)
             Channel_Data_Byte(POS + 6) = a(0)
-            width = ComboBox特殊码延时.Text
-            a = BitConverter.GetBytes(width)
+            delay = ComboBox特殊码延时.Text
+            a = BitConverter.GetBytes(delay)
             Channel_Data_Byte(POS + 7) = a(1)
             Channel_Data_Byte(POS + 8) = a(0)
             Channel_Data_Byte(POS + 9) = ComboBoxPTTID.SelectedIndex + 1
