@@ -358,9 +358,4 @@ Partial Public Class Form1
         End Select
     End Sub
 
-#Region "界面设计"
-
-#End Region
-
-
 End Class

@@ -258,8 +258,6 @@ Partial Public Class Form1
                 Channel_Data_Byte(POS + 11) = TextBoxPTTID码.Text.Length
             End If
 
-            POS = &H4310
-            ReDim tp(3)
             POS = &H4370
             ' Each calibration point takes 8 bytes. The first 4 hold the frequency in MHz times
             ' 1,000,000, big-endian, so 400.125 becomes 400125000. Three power bytes and one more
